@@ -400,6 +400,10 @@ Module Enums
         输出口4有效类型                         '6
         输出口4设置                             '7
         总数
+        Btn1 = PY_Output + 1                    '输出口1设置 in ModConfig
+        Btn2 = PY_Output + 3
+        Btn3 = PY_Output + 5
+        Btn4 = PY_Output + 7
     End Enum
 
     ''' <summary>

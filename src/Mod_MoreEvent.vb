@@ -133,6 +133,7 @@ Module Mod_MoreEvent
     End Enum
 
     Public selectID As Integer
+    Public MoreEventChoiceNum As Integer = 60 '每条事件的采样数
     Event ReadMoreOverEvent_Big()
     Event Clear_MoreEvent()
     Public MoreEventRecord_SmallAddr As UInteger
