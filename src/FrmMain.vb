@@ -13,7 +13,7 @@ Public Class FrmMain
         Works()
         ModAddrToolStripComboBox.SelectedIndex = ModAddr - 1
         _Button = BtnCancel
-        _Label2 = Label2
+        Main_Work._Label2 = Label2
         Label2.Text = ModName
         AddHandler Ev_MsgboxShow, AddressOf UI_MsgboxShow
         AddHandler Ev_ProgressBarShow, AddressOf ProgressBarShow
