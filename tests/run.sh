@@ -4,10 +4,11 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests -nologo -v q
+dotnet build stubs/HATC60Device -nologo -v q
 runner=$(dotnet msbuild tests -nologo -getProperty:XunitConsole48Path)
 display=()
 [ -n "${DISPLAY:-}" ] || display=(xvfb-run -a)
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_CONFIG=$(bash stubs/mono-config.sh)
 log=$(mktemp)
 set +e
 "${display[@]}" mono "$runner" tests/bin/Debug/net48/HATC60.Tests.dll -parallel none "$@" 2>&1 | tee "$log"
