@@ -4,6 +4,7 @@
 ''' one line per request.
 ''' </summary>
 Friend Class Device
+    Implements IDisposable
     Public ReadOnly Log As New List(Of String)
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly Socat As Process
@@ -23,6 +24,7 @@ Friend Class Device
         Do Until File.Exists(Link)
             Threading.Thread.Sleep(50)
         Loop
+        Works()
         ComTimer = New Timers.Timer
         _Button = New Button
         Main_Work._Label2 = New Label
@@ -48,7 +50,8 @@ Friend Class Device
         Next
     End Sub
 
-    Public Sub [Stop]()
+    Public Sub [Stop]() Implements IDisposable.Dispose
+        If Socat.HasExited Then Exit Sub
         RemoveHandler Ev_MsgboxShow, AddressOf Messages.Add
         COM.Close()
         Socat.Kill()

@@ -31,77 +31,79 @@ Public Class LinkTests
 
     <Fact>
     Public Sub IdentifiesTheControllerAndGoesBackToStepOneWhenNothingAnswers()
-        Dim Dev As New Device(Image(LockWord:=2))
-        Dev.Steps(1, 2)
-        Assert.Equal("HATC60", MonitorModName)
-        Assert.Equal(60, CInt(ModuleData(16)))
-        Assert.Equal(12, SFVersion)
-        Assert.Equal(2, CInt(comFlag))
-        Assert.Equal({1280, 1, 2, 3, 4, 5, 6, 7}, BitData.Take(8).Select(Function(w) CInt(w)))
-        Assert.False(ComData_Err)
-        For Each Model In {(100, "HAT821"), (77, "HATC60")}
-            Assert.True(ReadWriteData(0, 6, 9916, Model.Item1))
-            Dev.Steps(2)
-            Assert.Equal(Model.Item2, MonitorModName)
-        Next
+        Using Dev As New Device(Image(LockWord:=2))
+            Dev.Steps(1, 2)
+            Assert.Equal("HATC60", MonitorModName)
+            Assert.Equal(60, CInt(ModuleData(16)))
+            Assert.Equal(12, SFVersion)
+            Assert.Equal(2, CInt(comFlag))
+            Assert.Equal({1280, 1, 2, 3, 4, 5, 6, 7}, BitData.Take(8).Select(Function(w) CInt(w)))
+            Assert.False(ComData_Err)
+            For Each Model In {(100, "HAT821"), (77, "HATC60")}
+                Assert.True(ReadWriteData(0, 6, 9916, Model.Item1))
+                Dev.Steps(2)
+                Assert.Equal(Model.Item2, MonitorModName)
+            Next
 
-        ModAddr = 9
-        Dev.Steps(2)
-        Assert.True(ComData_Err)
-        Main_Cycle()
-        Assert.Equal(1, CInt(WorkNum))
-        Dev.Stop()
+            ModAddr = 9
+            Dev.Steps(2)
+            Assert.True(ComData_Err)
+            Main_Cycle()
+            Assert.Equal(1, CInt(WorkNum))
+        End Using
     End Sub
 
     <Fact>
     Public Sub ReadsTheSevenBlocksAndOnlyTenAtsWordsFromVersionTen()
-        Dim Dev As New Device(Image())
-        Dev.Steps(1, 2)
-        ComCmd.RConfig = True
-        Dev.Steps(3)
-        Assert.Equal(Settings, IndataConfig)
-        Assert.Contains(Info(info_Text.读取配置完成), Dev.Messages)
+        Using Dev As New Device(Image())
+            Dev.Steps(1, 2)
+            ComCmd.RConfig = True
+            Dev.Steps(3)
+            Assert.Equal(Settings, IndataConfig)
+            Assert.Contains(Info(info_Text.读取配置完成), Dev.Messages)
 
-        Assert.True(ReadWriteData(ModAddr, 6, 9905, 10))
-        Dev.Steps(2)
-        IndataConfig(38) = 7
-        ComCmd.RConfig = True
-        Dev.Steps(3)
-        Assert.Equal(7, CInt(IndataConfig(38)))
-        Dev.Stop()
-        Assert.Contains("03 2200 10", Dev.Log)
+            Assert.True(ReadWriteData(ModAddr, 6, 9905, 10))
+            Dev.Steps(2)
+            IndataConfig(38) = 7
+            ComCmd.RConfig = True
+            Dev.Steps(3)
+            Assert.Equal(7, CInt(IndataConfig(38)))
+            Dev.Stop()
+            Assert.Contains("03 2200 10", Dev.Log)
+        End Using
     End Sub
 
     <Fact>
     Public Sub WritesOnlyTheChangedWordsAndNothingWhenTheLockWordForbidsIt()
-        Dim Dev As New Device(Image())
-        Dev.Steps(1, 2)
-        Settings.CopyTo(IndataConfig, 0)
-        IndataConfig(7) = 380
-        IndataConfig(30) = 5
-        OperatePower = 1
-        ComCmd.WConfig = True
-        Dev.Steps(4)
-        Assert.Contains(Info(info_Text.模块配置写入完成), Dev.Messages)
+        Using Dev As New Device(Image())
+            Dev.Steps(1, 2)
+            Settings.CopyTo(IndataConfig, 0)
+            IndataConfig(7) = 380
+            IndataConfig(30) = 5
+            OperatePower = 1
+            ComCmd.WConfig = True
+            Dev.Steps(4)
+            Assert.Contains(Info(info_Text.模块配置写入完成), Dev.Messages)
 
-        Assert.True(ReadWriteData(ModAddr, 6, 3406, 3))
-        Dev.Steps(2)
-        IndataConfig(8) = 0
-        ComCmd.WConfig = True
-        Dev.Steps(4)
-        Assert.Contains(Info(info_Text.遥调不使能), Dev.Messages)
-        Dev.Stop()
-        Assert.Equal({"06 2007 380", "06 2202 5", "06 3406 3"}, Requests(Dev, "06"))
+            Assert.True(ReadWriteData(ModAddr, 6, 3406, 3))
+            Dev.Steps(2)
+            IndataConfig(8) = 0
+            ComCmd.WConfig = True
+            Dev.Steps(4)
+            Assert.Contains(Info(info_Text.遥调不使能), Dev.Messages)
+            Dev.Stop()
+            Assert.Equal({"06 2007 380", "06 2202 5", "06 3406 3"}, Requests(Dev, "06"))
+        End Using
     End Sub
 
     <Fact>
     Public Sub IdentifiesAndReadsOverTheUsbLink()
-        Dim Dev As New Device(Image(), Usb:=True)
-        Dev.Steps(1, 2)
-        Assert.Equal(60, CInt(ModuleData(16)))
-        ComCmd.RConfig = True
-        Dev.Steps(3)
-        Assert.Equal(Settings, IndataConfig)
-        Dev.Stop()
+        Using Dev As New Device(Image(), Usb:=True)
+            Dev.Steps(1, 2)
+            Assert.Equal(60, CInt(ModuleData(16)))
+            ComCmd.RConfig = True
+            Dev.Steps(3)
+            Assert.Equal(Settings, IndataConfig)
+        End Using
     End Sub
 End Class

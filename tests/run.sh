@@ -11,8 +11,9 @@ display=()
 export MONO_IOMAP=all MONO_CONFIG=$(bash stubs/mono-config.sh)
 log=$(mktemp)
 set +e
-"${display[@]}" mono "$runner" tests/bin/Debug/net48/HATC60.Tests.dll -parallel none "$@" 2>&1 | tee "$log"
-status=${PIPESTATUS[0]}
+"${display[@]}" mono "$runner" tests/bin/Debug/net48/HATC60.Tests.dll -parallel none "$@" > "$log" 2>&1
+status=$?
+cat "$log"
 set -e
 total=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' "$log" | tail -1 | grep -o '[0-9]*' | tr '\n' ' ')
 read -r all errors failed skipped <<< "${total:-0 1 0 0}"
