@@ -5,9 +5,31 @@ Partial Public Class frmWatch
     ''' These are parallel string tables for simplified Chinese, traditional Chinese and English,
     ''' each indexed by UseStr. They need the same length and order.
     ''' </summary>
-    Dim UseStr_C() As String
-    Dim UseStr_TW() As String
-    Dim UseStr_E() As String
+    Dim UseStr_C() As String = [Enum].GetNames(GetType(UseStr))
+    Dim UseStr_TW() As String = New String() {"主用", "備用", "警告報警", "一路電壓正常", "一路合閘指示", "二路電壓正常", "二路合閘指示", "市電", "交流油機", "直流油機", "油機1運行異常", _
+        "油機2運行異常", "開關轉換失敗", "開關量1嚴重故障輸入", "開關量2嚴重故障輸入", "開關量3嚴重故障輸入", "一路電壓不平衡", "一路電壓異常", _
+        "二路電壓不平衡", "二路電壓異常", "油機1故障", "油機2故障", "油機1停機失敗", "油機2停機失敗", "開關量1告警輸入", "開關量2告警輸入", _
+        "開關量3告警輸入", "可編程輸入口1", "可編程輸入口2", "可編程輸出口1", "可編程輸出口2", "可編程輸出口3", "可編程輸出口4", "QS1合閘控制輸出", _
+        "QS1分閘控制輸出", "QS2合閘控制輸出", "QS2分閘控制輸出", "開關脫扣", "故障報警", "S1負載過流警告", "S2負載過流警告", "強制分斷警告報警", _
+        "電池欠壓警告", "電池過壓警告", "同步失敗警告", "S1合閘失敗", "S1分閘失敗", "S2合閘失敗", "S2分閘失敗", "S1負載過流跳閘", "S2負載過流跳閘", _
+        "強制分斷故障", "S1發電機組故障", "S2發電機組故障", "開關脫扣報警", "同步失敗故障", "QS1開關合閘狀態", "QS2開關合閘狀態", "手動", _
+        "自動", "S1合閘", "S1分閘", "S1主用", "報警復位", "發電機組開機", "發電機組停機", "S2合閘", "S2分閘", "S2主用", "分閘狀態", _
+        "自投自復", "自投不自復", "QS1開關脫扣故障", "分閘控制輸出"}
+    Dim UseStr_E() As String = New String() {"Master", "Standby", "Warn Alarm", "S1 Normal", "S1 Closed", "S2 Normal", "S2 Closed", _
+        "Mains", "AC Genset", "DC Genset", "Genset1 Abnormal", "Genset2 Abnormal", "Transition Fault", _
+        "Input1 Critical Fault", "Input2 Critical Fault", "Input3 Critical Fault", "S1 Volt Unbalance", _
+        "S1 unavailable", "S2 Volt Unbalance", "S2 unavailable", "Genset1 Fault", "Genset2 Fault", _
+        "Genset1 Stop Fail", "Genset2 Stop Fail", "Input1 Warn", "Input2 Warn", "Input3 Warn", _
+        "Digital Input 1", "Digital Input 2", "Digital Output 1", "Digital Output 2", "Digital Output 3", _
+        "Digital Output 4", "QS1 Close Control", "QS1 Open Control", "QS2 Close Control", "QS2 Open Control", _
+        "Breaker Trip", "Fault Alarm", "S1 Load Overcurrent Warn", "S2 Load Overcurrent Warn", _
+        "Forced Open Warn", "Battery Under Volt", "Battery Over Volt", "Sync Fail Warn", "QS1 Failed to Close", _
+        "QS1 Failed to Open", "QS2 Failed to Close", "QS2 Failed to Open", "S1 Load Overcurrent Trip", _
+        "S2 Load Overcurrent Trip", "Forced Open Fault", "S1 Genset Fault", "S2 Genset Fault", _
+        "Switch Trip Alarm", "Sync Fail Fault", "QS1 Closed Input", "QS2 Closed Input", "Manual", _
+        "Auto", "QS1 Close", "QS1 Open", "S1 Master", "Alarm Reset", "Genset Start Output", _
+        "Genset Stop", "QS2 Close", "QS2 Open", "S2 Master", "Opened Input", "AutoTrans./Res.", _
+        "AutoTrans/NonRes", "QS1 Breaker Trip Fault", "Open Control"}
 
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
@@ -349,7 +371,7 @@ Partial Public Class frmWatch
     ''' The ON button of the first output pair sends code 13 with flag 1, and Btn_12 sends the same
     ''' code with flag 0.
     ''' </summary>
-    Private Sub Btn_11_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btn_11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_11.Click
         ' Every remote command writes the same three globals: the on/off flag, the command code,
         ' then WorkNum = 8. Keep WorkNum last so the flag and code are already in place when it
         ' changes. Codes 13 to 16 belong to the four ON/OFF button pairs, one code per pair, with
@@ -359,7 +381,7 @@ Partial Public Class frmWatch
         WorkNum = 8
     End Sub
 
-    Private Sub Btn_12_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btn_12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_12.Click
         RemoteContorlFlag = 0
         ComCmd.RemoteControl = 13
         WorkNum = 8
@@ -368,13 +390,13 @@ Partial Public Class frmWatch
     ''' <summary>
     ''' The second output pair uses code 14.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 14
         WorkNum = 8
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         RemoteContorlFlag = 0
         ComCmd.RemoteControl = 14
         WorkNum = 8
@@ -383,13 +405,13 @@ Partial Public Class frmWatch
     ''' <summary>
     ''' The third output pair uses code 15.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 15
         WorkNum = 8
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
         RemoteContorlFlag = 0
         ComCmd.RemoteControl = 15
         WorkNum = 8
@@ -398,13 +420,13 @@ Partial Public Class frmWatch
     ''' <summary>
     ''' The fourth output pair uses code 16.
     ''' </summary>
-    Private Sub Button5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 16
         WorkNum = 8
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
         RemoteContorlFlag = 0
         ComCmd.RemoteControl = 16
         WorkNum = 8
@@ -426,7 +448,7 @@ Partial Public Class frmWatch
         End If
     End Sub
 
-    Private Sub PictureBox68_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox68_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox68.Click
 
         ' PictureBox68 and PictureBox69 both send code 5, and only the flag tells them apart. Flag
         ' 0 is this one, with the "manual" tooltip, and flag 1 is PictureBox69, with the "Auto"
@@ -436,13 +458,13 @@ Partial Public Class frmWatch
         WorkNum = 8
     End Sub
 
-    Private Sub PictureBox69_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox69_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox69.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 5
         WorkNum = 8
     End Sub
 
-    Private Sub PictureBox70_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox70_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox70.Click
         ' Reset sends code 8 with flag 1.
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 8
@@ -453,7 +475,7 @@ Partial Public Class frmWatch
     ''' This handler is shared by the picture boxes through sender, so it must not refer to a
     ''' specific box.
     ''' </summary>
-    Private Sub PictureBox7_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox7_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox68.MouseEnter, PictureBox69.MouseEnter, PictureBox70.MouseEnter
         Dim sp As PictureBox
 
         sp = DirectCast(sender, PictureBox)
@@ -472,7 +494,7 @@ Partial Public Class frmWatch
 
     End Sub
 
-    Private Sub PictureBox7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox68.MouseLeave, PictureBox69.MouseLeave, PictureBox70.MouseLeave
         Dim sp As PictureBox
 
         sp = DirectCast(sender, PictureBox)
@@ -490,7 +512,7 @@ Partial Public Class frmWatch
     ''' <summary>
     ''' The tooltip text is assigned here, on press, rather than when the form loads.
     ''' </summary>
-    Private Sub PictureBox68_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PictureBox68_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox68.MouseDown, PictureBox69.MouseDown, PictureBox70.MouseDown
         Dim sp As PictureBox
 
         sp = DirectCast(sender, PictureBox)
@@ -513,7 +535,7 @@ Partial Public Class frmWatch
         End Select
     End Sub
 
-    Private Sub PictureBox68_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PictureBox68_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox68.MouseUp, PictureBox69.MouseUp, PictureBox70.MouseUp
 
         Dim sp As PictureBox
 
@@ -533,19 +555,19 @@ Partial Public Class frmWatch
     ''' <summary>
     ''' S1 priority sends code 6, and S2 priority in Label88 sends code 7, both with flag 1.
     ''' </summary>
-    Private Sub Label87_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label87_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label87.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 6
         WorkNum = 8
     End Sub
 
-    Private Sub Label88_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label88_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label88.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 7
         WorkNum = 8
     End Sub
 
-    Private Sub frmWatch_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmWatch_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         ' VisibleChanged fires when the form is hidden as well as shown, so this focus call runs
         ' on both.
         Me.CheckBox1.Focus()
@@ -555,26 +577,26 @@ Partial Public Class frmWatch
     ''' The genset commands use codes 9 to 12: S1 start, S1 stop, S2 start, S2 stop. Each always
     ''' sends flag 1.
     ''' </summary>
-    Private Sub Label19_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label19_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label19.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 9
         WorkNum = 8
     End Sub
 
-    Private Sub Label23_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label23.Click
 
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 10
         WorkNum = 8
     End Sub
 
-    Private Sub Label9_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label9.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 11
         WorkNum = 8
     End Sub
 
-    Private Sub Label11_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label11.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 12
         WorkNum = 8
@@ -584,19 +606,19 @@ Partial Public Class frmWatch
     ''' The switch commands use code 1 for QS1 close, 2 for open and 3 for QS2 close, each with flag
     ''' 1.
     ''' </summary>
-    Private Sub Label12_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label12.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 1
         WorkNum = 8
     End Sub
 
-    Private Sub Label17_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label17.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 2
         WorkNum = 8
     End Sub
 
-    Private Sub Label18_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label18_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label18.Click
         RemoteContorlFlag = 1
         ComCmd.RemoteControl = 3
         WorkNum = 8

@@ -82,7 +82,7 @@ Partial Public Class frmWatch
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
         ' Any of three conditions switches the screen to its idle look: a data error, a
         ' communication error, or a connected module whose name differs from ModName. Everything
@@ -443,7 +443,7 @@ Partial Public Class frmWatch
 
     End Sub
 
-    Private Sub PicLed2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PicLed2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLed1.MouseEnter, PicLed2.MouseEnter
         Dim Str As String = ""
         ' The sender is matched by control name through late binding. Any other sender gets an
         ' empty tooltip.
@@ -456,18 +456,18 @@ Partial Public Class frmWatch
         ToolTip1.SetToolTip(sender, Str)
     End Sub
 
-    Private Sub PicLed4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PicLed4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLed1.MouseLeave, PicLed2.MouseLeave
         ToolTip1.Hide(sender)
     End Sub
 
     ''' <summary>
     ''' This clears the flag set in Load, so the two must stay paired.
     ''' </summary>
-    Private Sub frmWatch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmWatch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ComCmd.RMonitorConfig = False
     End Sub
 
-    Private Sub frmWatch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmWatch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A Windows Forms timer raises Tick on the UI thread, so no tick can run until Load
         ' returns. Because of that, the order of these lines does not affect the first refresh.
         Timer1.Enabled = True

@@ -9,12 +9,8 @@ Public Class ConfigFileTests
 
     <Fact>
     Public Sub AValueEditedOnAPageComesBackFromTheSavedFile()
-        Dim Host As New Form
-        Dim Page As New Frm_ACVolt With {.TopLevel = False}
-        Host.Controls.Add(Page)
-        Host.Show()
-        fr = Page
-        Page.Show()
+        Dim Page As New Frm_ACVolt
+        Dim Host As Form = ShowPage(Page)
         Page.EditConfig_10.CValue = 380
         Assert.True(SaveFile(FileName))
         IndataConfig(7) = 220

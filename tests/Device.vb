@@ -50,6 +50,10 @@ Friend Class Device
         Next
     End Sub
 
+    Public Function Requests(ByVal Code As String) As String()
+        Return Log.Where(Function(l) l.StartsWith(Code)).ToArray()
+    End Function
+
     Public Sub [Stop]() Implements IDisposable.Dispose
         If Socat.HasExited Then Exit Sub
         RemoveHandler Ev_MsgboxShow, AddressOf Messages.Add

@@ -21,4 +21,35 @@ Friend Module Helpers
         Closer.Dispose()
         Return Shown
     End Function
+
+    ''' <summary>
+    ''' Lets this thread's message loop run for a while, so that form timers tick.
+    ''' </summary>
+    Sub Pump(ByVal Milliseconds As Integer)
+        Dim Until As Date = Now.AddMilliseconds(Milliseconds)
+        Do While Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a control as a user does, through its Click event.
+    ''' </summary>
+    Sub Click(ByVal Target As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Shows a page inside a shown window and makes it Define.fr, as FrmMain does.
+    ''' </summary>
+    Function ShowPage(ByVal Page As Form) As Form
+        Dim Host As New Form
+        Page.TopLevel = False
+        Host.Controls.Add(Page)
+        Host.Show()
+        fr = Page
+        Page.Show()
+        Return Host
+    End Function
 End Module

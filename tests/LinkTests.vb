@@ -25,10 +25,6 @@ Public Class LinkTests
         Return Text
     End Function
 
-    Private Function Requests(ByVal Dev As Device, ByVal Code As String) As String()
-        Return Dev.Log.Where(Function(l) l.StartsWith(Code)).ToArray()
-    End Function
-
     <Fact>
     Public Sub IdentifiesTheControllerAndGoesBackToStepOneWhenNothingAnswers()
         Using Dev As New Device(Image(LockWord:=2))
@@ -92,7 +88,7 @@ Public Class LinkTests
             Dev.Steps(4)
             Assert.Contains(Info(info_Text.遥调不使能), Dev.Messages)
             Dev.Stop()
-            Assert.Equal({"06 2007 380", "06 2202 5", "06 3406 3"}, Requests(Dev, "06"))
+            Assert.Equal({"06 2007 380", "06 2202 5", "06 3406 3"}, Dev.Requests("06"))
         End Using
     End Sub
 
