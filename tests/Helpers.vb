@@ -1,9 +1,9 @@
 ''' <summary>
-''' Runs an action that shows a message box on this thread, closes the box once it is up, and
-''' returns the box's caption and text (Nothing when no box was shown).
+''' Runs an action that shows a message box on this thread, answers it (or closes it) once it is
+''' up, and returns the box's caption and text (Nothing when no box was shown).
 ''' </summary>
 Friend Module Helpers
-    Function CloseMessageBox(ByVal action As Action) As String
+    Function CloseMessageBox(ByVal action As Action, Optional ByVal Answer As DialogResult = DialogResult.None) As String
         Dim Shown As String = Nothing
         Dim Closer As New Timer With {.Interval = 100}
         AddHandler Closer.Tick, Sub()
@@ -11,7 +11,8 @@ Friend Module Helpers
                                         If f.GetType.Name.Contains("MessageBox") Then
                                             Dim Field = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                             Shown = f.Text & "|" & If(Field Is Nothing, "", Field.GetValue(f))
-                                            f.Close()
+                                            Dim Choice = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer.ToString)
+                                            If Choice Is Nothing Then f.Close() Else Choice.PerformClick()
                                             Exit For
                                         End If
                                     Next
