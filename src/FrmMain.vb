@@ -3,10 +3,10 @@ Public Class FrmMain
     ''' <summary>
     ''' The pages TreeView1 offers, in tree order, with their names in the three languages.
     ''' </summary>
-    Private Pages() As Type = New Type() {GetType(Frm_ACVolt), GetType(Frm_ATS), GetType(frmWatch), GetType(Frm_EventLog), GetType(Frm_MoreEvent)}
-    Private Pages_C() As String = New String() {"交流电压", "ATS设置", "监控", "事件记录", "更多事件"}
-    Private Pages_TW() As String = New String() {"交流電壓", "ATS設置", "監控", "事件記錄", "更多事件"}
-    Private Pages_E() As String = New String() {"AC Voltage", "ATS", "Monitor", "Event Log", "More Events"}
+    Private Pages() As Type = New Type() {GetType(Frm_ACVolt), GetType(Frm_ATS), GetType(frmWatch), GetType(Frm_EventLog), GetType(Frm_MoreEvent), GetType(Frm_Calibration)}
+    Private Pages_C() As String = New String() {"交流电压", "ATS设置", "监控", "事件记录", "更多事件", "校准"}
+    Private Pages_TW() As String = New String() {"交流電壓", "ATS設置", "監控", "事件記錄", "更多事件", "校準"}
+    Private Pages_E() As String = New String() {"AC Voltage", "ATS", "Monitor", "Event Log", "More Events", "Calibration"}
 
     Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SysInit()
