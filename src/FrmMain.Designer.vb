@@ -27,6 +27,12 @@ Partial Class FrmMain
         Me.ComToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ReadConfigToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.WriteConfigToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.WriteModAddrToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.WritePictureToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.LanguageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ChineseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.EnglishToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.TraditionalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
         Me.ModAddrToolStripLabel = New System.Windows.Forms.ToolStripLabel
         Me.ModAddrToolStripComboBox = New System.Windows.Forms.ToolStripComboBox
@@ -47,7 +53,7 @@ Partial Class FrmMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.ComToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.ComToolStripMenuItem, Me.LanguageToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(984, 24)
@@ -76,7 +82,7 @@ Partial Class FrmMain
         '
         'ComToolStripMenuItem
         '
-        Me.ComToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ReadConfigToolStripMenuItem, Me.WriteConfigToolStripMenuItem})
+        Me.ComToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ReadConfigToolStripMenuItem, Me.WriteConfigToolStripMenuItem, Me.WriteModAddrToolStripMenuItem, Me.WritePictureToolStripMenuItem})
         Me.ComToolStripMenuItem.Name = "ComToolStripMenuItem"
         Me.ComToolStripMenuItem.Text = "通信"
         '
@@ -89,6 +95,37 @@ Partial Class FrmMain
         '
         Me.WriteConfigToolStripMenuItem.Name = "WriteConfigToolStripMenuItem"
         Me.WriteConfigToolStripMenuItem.Text = "写入配置"
+        '
+        'WriteModAddrToolStripMenuItem
+        '
+        Me.WriteModAddrToolStripMenuItem.Name = "WriteModAddrToolStripMenuItem"
+        Me.WriteModAddrToolStripMenuItem.Text = "写模块地址"
+        '
+        'WritePictureToolStripMenuItem
+        '
+        Me.WritePictureToolStripMenuItem.Name = "WritePictureToolStripMenuItem"
+        Me.WritePictureToolStripMenuItem.Text = "写开机画面"
+        '
+        'LanguageToolStripMenuItem
+        '
+        Me.LanguageToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ChineseToolStripMenuItem, Me.EnglishToolStripMenuItem, Me.TraditionalToolStripMenuItem})
+        Me.LanguageToolStripMenuItem.Name = "LanguageToolStripMenuItem"
+        Me.LanguageToolStripMenuItem.Text = "语言"
+        '
+        'ChineseToolStripMenuItem
+        '
+        Me.ChineseToolStripMenuItem.Name = "ChineseToolStripMenuItem"
+        Me.ChineseToolStripMenuItem.Text = "简体中文"
+        '
+        'EnglishToolStripMenuItem
+        '
+        Me.EnglishToolStripMenuItem.Name = "EnglishToolStripMenuItem"
+        Me.EnglishToolStripMenuItem.Text = "English"
+        '
+        'TraditionalToolStripMenuItem
+        '
+        Me.TraditionalToolStripMenuItem.Name = "TraditionalToolStripMenuItem"
+        Me.TraditionalToolStripMenuItem.Text = "繁體中文"
         '
         'ToolStrip1
         '
@@ -203,6 +240,12 @@ Partial Class FrmMain
     Friend WithEvents ComToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReadConfigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WriteConfigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WriteModAddrToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WritePictureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LanguageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChineseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnglishToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TraditionalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ModAddrToolStripLabel As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ModAddrToolStripComboBox As System.Windows.Forms.ToolStripComboBox

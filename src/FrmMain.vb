@@ -21,6 +21,7 @@ Public Class FrmMain
         AddHandler Ev_ChangeTreeview, AddressOf LoadTree
         Linguister()
         TreeView1.SelectedNode = TreeView1.Nodes(0)
+        WritePictureToolStripMenuItem.Visible = writePicFunc
 
         USB_Com = (ComPort = "USB")
         Com_Err = False
@@ -86,11 +87,43 @@ Public Class FrmMain
         ComCmd.RConfig = True
     End Sub
 
-    Private Sub WriteConfigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteConfigToolStripMenuItem.Click
+    ''' <summary>
+    ''' Writing the start-up picture is a configuration write that sends the picture after it.
+    ''' </summary>
+    Private Sub WriteConfigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteConfigToolStripMenuItem.Click, WritePictureToolStripMenuItem.Click
         If MsgBox(Info(info_Text.确认将配置写入模块_非专业人员请勿操作), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Info(info_Text.提示)) <> MsgBoxResult.Yes Then Exit Sub
         ReadValueFlag = False
         UI_Set_fr_From()
+        ComCmd.WritePicture = (sender Is WritePictureToolStripMenuItem)
         ComCmd.WConfig = True
+    End Sub
+
+    ''' <summary>
+    ''' The cycle writes the new address to register 3400 at address 0; the user then chooses it
+    ''' in ModAddrToolStripComboBox.
+    ''' </summary>
+    Private Sub WriteModAddrToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteModAddrToolStripMenuItem.Click
+        Dim NewAddr As Integer = Val(InputBox(WriteModAddrToolStripMenuItem.Text & " (1-254)", Info(info_Text.提示), ModAddr))
+        If NewAddr >= 1 And NewAddr <= 254 Then WriteModaddr = NewAddr
+    End Sub
+
+    ''' <summary>
+    ''' Switches the language, then reloads the main window's texts, the tree and the open page.
+    ''' </summary>
+    Private Sub LanguageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChineseToolStripMenuItem.Click, EnglishToolStripMenuItem.Click, TraditionalToolStripMenuItem.Click
+        Dim Page As Type = fr.GetType
+        If sender Is ChineseToolStripMenuItem Then
+            LanguageSoft = Language.简体中文
+            LanguageHelper.SetLanguage("zh-CN", Me)
+        ElseIf sender Is TraditionalToolStripMenuItem Then
+            LanguageSoft = Language.繁体中文
+            LanguageHelper.SetLanguage("zh-TW", Me)
+        Else
+            LanguageSoft = Language.英文
+            LanguageHelper.SetLanguage("en-US", Me)
+        End If
+        Linguister()
+        TreeView1.SelectedNode = TreeView1.Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Tag Is Page)
     End Sub
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
@@ -125,6 +158,9 @@ Public Class FrmMain
             ComToolStripMenuItem.Text = "通信"
             ReadConfigToolStripMenuItem.Text = "读取配置"
             WriteConfigToolStripMenuItem.Text = "写入配置"
+            WriteModAddrToolStripMenuItem.Text = "写模块地址"
+            WritePictureToolStripMenuItem.Text = "写开机画面"
+            LanguageToolStripMenuItem.Text = "语言"
             ModAddrToolStripLabel.Text = "模块地址"
             BtnCancel.Text = "取消"
         ElseIf LanguageSoft = Language.繁体中文 Then
@@ -135,6 +171,9 @@ Public Class FrmMain
             ComToolStripMenuItem.Text = "通訊"
             ReadConfigToolStripMenuItem.Text = "讀取配置"
             WriteConfigToolStripMenuItem.Text = "寫入配置"
+            WriteModAddrToolStripMenuItem.Text = "寫模塊地址"
+            WritePictureToolStripMenuItem.Text = "寫開機畫面"
+            LanguageToolStripMenuItem.Text = "語言"
             ModAddrToolStripLabel.Text = "模塊地址"
             BtnCancel.Text = "取消"
         Else
@@ -145,6 +184,9 @@ Public Class FrmMain
             ComToolStripMenuItem.Text = "Communication"
             ReadConfigToolStripMenuItem.Text = "Read Configuration"
             WriteConfigToolStripMenuItem.Text = "Write Configuration"
+            WriteModAddrToolStripMenuItem.Text = "Write Module Address"
+            WritePictureToolStripMenuItem.Text = "Write Start-up Picture"
+            LanguageToolStripMenuItem.Text = "Language"
             ModAddrToolStripLabel.Text = "Module Address"
             BtnCancel.Text = "Cancel"
         End If

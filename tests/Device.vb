@@ -24,6 +24,7 @@ Friend Class Device
         Do Until File.Exists(Link)
             Threading.Thread.Sleep(50)
         Loop
+        LanguageSoft = Language.简体中文
         Works()
         ComTimer = New Timers.Timer
         _Button = New Button
