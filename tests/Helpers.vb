@@ -1,17 +1,21 @@
 ''' <summary>
-''' Runs an action that shows a message box on this thread, answers it (or closes it) once it is
-''' up, and returns the box's caption and text (Nothing when no box was shown).
+''' Runs an action that shows dialogs on this thread, answers each once it is up with the next of
+''' Answers (a message box is closed when none is left) and returns what each showed, one line a
+''' dialog: its caption and text (Nothing when no dialog was shown).
 ''' </summary>
 Friend Module Helpers
-    Function CloseMessageBox(ByVal action As Action, Optional ByVal Answer As DialogResult = DialogResult.None) As String
+    Function CloseMessageBox(ByVal action As Action, ByVal ParamArray Answers() As DialogResult) As String
         Dim Shown As String = Nothing
+        Dim Count As Integer = 0
         Dim Closer As New Timer With {.Interval = 100}
         AddHandler Closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms
-                                        If f.GetType.Name.Contains("MessageBox") Then
+                                        If f.Modal And f.Visible Then
                                             Dim Field = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                            Shown = f.Text & "|" & If(Field Is Nothing, "", Field.GetValue(f))
-                                            Dim Choice = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer.ToString)
+                                            Shown &= If(Shown Is Nothing, "", vbLf) & f.Text & "|" & If(Field Is Nothing, String.Join(" ", f.Controls.OfType(Of Label).Select(Function(l) l.Text)), Field.GetValue(f))
+                                            Dim Answer As DialogResult = If(Count < Answers.Length, Answers(Count), DialogResult.None)
+                                            Count += 1
+                                            Dim Choice = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer.ToString Or (Answer <> DialogResult.None And b.DialogResult = Answer))
                                             If Choice Is Nothing Then f.Close() Else Choice.PerformClick()
                                             Exit For
                                         End If

@@ -93,6 +93,23 @@ Public Class LinkTests
     End Sub
 
     <Fact>
+    Public Sub AFailedWriteOffersRetryAndCancelGivesUp()
+        Using Dev As New Device(Image())
+            Dev.Steps(1, 2)
+            Settings.CopyTo(IndataConfig, 0)
+            Settings.CopyTo(ModConfig, 0)
+            IndataConfig(7) = 380
+            CancelFlag = 1
+            Dev.Stop()
+            Dim Written As Boolean = True
+            Dim Shown As String = CloseMessageBox(Sub() Written = WriteConfig(), DialogResult.OK, DialogResult.Cancel)
+            Assert.False(Written)
+            Assert.Equal(2, Shown.Split(CChar(vbLf)).Length)
+            Assert.Contains(Info(info_Text.写入数据失败), Shown)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub IdentifiesAndReadsOverTheUsbLink()
         Using Dev As New Device(Image(), Usb:=True)
             Dev.Steps(1, 2)
