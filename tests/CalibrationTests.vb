@@ -2,7 +2,7 @@ Public Class CalibrationTests
 
     <Fact>
     Public Sub ThePageShowsTheCoefficientsAndWritesOnlyTheNewOnesUnlessLocked()
-        Using Dev As New Device("3400 1" & vbLf & "9916 60" & vbLf & "9000 1000 1001 1002 1003 1004 1005 1006 1007 1008 1009 1010 1011 1012 0")
+        Using Dev As New Device(Device.Identity & "9000 1000 1001 1002 1003 1004 1005 1006 1007 1008 1009 1010 1011 1012 0")
             Dev.Steps(1, 2)
             Dim Page As New Frm_Calibration
             Dim Host As Form = ShowPage(Page)

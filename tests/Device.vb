@@ -5,6 +5,10 @@
 ''' </summary>
 Friend Class Device
     Implements IDisposable
+    ''' <summary>
+    ''' The least a register image needs to be identified: address 1 and product code 60.
+    ''' </summary>
+    Public Const Identity As String = "3400 1" & vbLf & "9916 60" & vbLf
     Public ReadOnly Log As New List(Of String)
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly Socat As Process

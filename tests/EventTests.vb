@@ -2,12 +2,11 @@
 ''' The event log pages against the controller stand-in.
 ''' </summary>
 Public Class EventTests
-    Private Const Identity As String = "3400 1" & vbLf & "9916 60" & vbLf
 
     <Fact>
     Public Sub TheEventLogShowsTheRecordsNewestFirstAndClearingEmptiesItAndTheController()
         Dim Records As String = "10000 2 0" & vbLf & "10002 0 3098 2319 1310 220 221 219 0 0 0 500 0 770" & vbLf & "10015 513 3098 2575 0 1 2 3 4 5 6 499 501 514"
-        Using Dev As New Device(Identity & Records)
+        Using Dev As New Device(Device.Identity & Records)
             Dev.Steps(1, 2)
             Dim Page As New Frm_EventLog
             Dim Host As Form = ShowPage(Page)
@@ -39,7 +38,7 @@ Public Class EventTests
             Records &= (30002 + 904 * k) & " " & k & " 3098 2319 1310" & vbLf
         Next
         Records &= "30910 231 232 233 0 0 0 0 0 0 5001 0"
-        Using Dev As New Device(Identity & Records)
+        Using Dev As New Device(Device.Identity & Records)
             Dev.Steps(1, 2)
             Dim Page As New Frm_MoreEvent
             Dim Host As Form = ShowPage(Page)

@@ -5,7 +5,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ANewAddressReachesTheControllerWhichThenAnswersThere()
-        Using Dev As New Device("3400 1" & vbLf & "9916 60")
+        Using Dev As New Device(Device.Identity)
             Dev.Steps(1, 2)
             WriteModaddr = 7
             OperatePower = 1
@@ -22,7 +22,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ThePictureFollowsAConfigurationWriteIntoFlash()
-        Using Dev As New Device("3400 1" & vbLf & "9916 60")
+        Using Dev As New Device(Device.Identity)
             Dev.Steps(1, 2)
             OperatePower = 1
             ReadModConfig(IndataConfig)

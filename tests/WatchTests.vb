@@ -48,7 +48,7 @@ Public Class WatchTests
 
     <Fact>
     Public Sub ClickedCommandsReachTheControllerAsCoilWritesUnlessTheLockWordForbidsThem()
-        Using Dev As New Device("3400 1" & vbLf & "9916 60")
+        Using Dev As New Device(Device.Identity)
             Dev.Steps(1, 2)
             Dim Page As New frmWatch
             Dim Host As Form = ShowPage(Page)
