@@ -195,7 +195,7 @@ Module Mod_MoreEvent
                 ' and the function returns False.
                 Ret = ReadWriteData(ModAddr, 3, CUShort(MoreEventAddr + 2 + MoreEventRecSize * k), 4, 0, , 100)
                 If Ret = False Then Return False
-                SetProgressBarValue(40 + 10 * (k + 1))
+                SetProgressBarValue(40 + 50 * (k + 1) \ j)
                 tmpEventChoice = CByte(InData(0))
                 ' The code byte is passed with all three language lists, so they must keep the
                 ' same order and length. This 821 order differs from the 830 lists.
@@ -252,7 +252,7 @@ Module Mod_MoreEvent
             For k = 0 To j - 1
                 Ret = ReadWriteData(ModAddr, 3, CUShort(MoreEventAddr + 2 + MoreEventRecSize * k), 4, 0, , 100)
                 If Ret = False Then Return False
-                SetProgressBarValue(40 + 10 * (k + 1))
+                SetProgressBarValue(40 + 50 * (k + 1) \ j)
                 tmpEventChoice = CByte(InData(0))
                 MoreEventRecord_Big(k).EventType = CStr((GetDisplayStr(MoreEvent_830_C, MoreEvent_830_TW, MoreEvent_830_E, tmpEventChoice)))
                 MoreEventRecord_Big(k).EventDate = "20" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(InData(1) Mod 256, "00"), 2) + "-" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(CUShort(InData(1)) >> 8, "00"), 2) + "-" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(InData(2) Mod 256, "00"), 2)

@@ -34,6 +34,7 @@ Friend Class Device
         _Button = New Button
         Main_Work._Label2 = New Label
         AddHandler Ev_MsgboxShow, AddressOf Messages.Add
+        AddHandler Ev_ProgressBarShow, AddressOf UI_ProgressBarShow
         Environment.SetEnvironmentVariable("HATC60_USB_PORT", Link)
         ComPort = If(Usb, "USB", Link)
         USB_Com = Usb
@@ -62,6 +63,7 @@ Friend Class Device
     Public Sub [Stop]() Implements IDisposable.Dispose
         If Socat.HasExited Then Exit Sub
         RemoveHandler Ev_MsgboxShow, AddressOf Messages.Add
+        RemoveHandler Ev_ProgressBarShow, AddressOf UI_ProgressBarShow
         COM.Close()
         Socat.Kill()
         Socat.WaitForExit()

@@ -33,20 +33,22 @@ Public Class EventTests
 
     <Fact>
     Public Sub MoreEventsSplitAtThePointerShowTheChosenEventsSamplesAndClear()
-        Dim Records As String = "30000 6 2" & vbLf
-        For k As Integer = 0 To 5
-            Records &= (30002 + 904 * k) & " " & k & " 3098 2319 1310" & vbLf
+        Dim Records As String = "30000 8 3" & vbLf
+        For k As Integer = 0 To 7
+            Records &= (30002 + 904 * k) & " " & (k Mod 6) & " 3098 2319 " & k & vbLf
         Next
-        Records &= "30910 231 232 233 0 0 0 0 0 0 5001 0"
+        Records &= "32718 231 232 233 0 0 0 0 0 0 5001 0"
         Using Dev As New Device(Device.Identity & Records)
             Dev.Steps(1, 2)
             Dim Page As New Frm_MoreEvent
             Dim Host As Form = ShowPage(Page)
             Click(Page.BtnRead)
             Dev.Steps(14)
-            Assert.Equal({1, 0, 5, 4, 3, 2}.Select(Function(k) MoreEvent_821_C(k)), Page.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.Text))
+            Assert.Equal({2, 1, 0, 7, 6, 5, 4, 3}.Select(Function(k) MoreEvent_821_C(k Mod 6) & " 09:0" & k & ":00"),
+                         Page.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.Text & " " & r.SubItems(2).Text))
+            Assert.Equal(Info(info_Text.读历史记录成功), Dev.Messages.Last)
 
-            Page.ListView1.Items(0).Selected = True
+            Page.ListView1.Items(7).Selected = True
             Dev.Steps(14)
             Assert.Equal(MoreEventChoiceNum, Page.ListView2.Items.Count)
             Assert.Equal({"1", "231", "232", "233", "0", "0", "0", "50.01", "0.00"},

@@ -1,12 +1,10 @@
 ' Stand-in for the HATC60 controller, which cannot be had here. A Modbus RTU slave with 65536
-' registers loaded from a register file (lines "address v1 v2 ...", decimal, # starts a comment),
-' the coils written to it and a flash image. It answers frames sent to its address (register
-' 3400) or to 0, or every address with --any-address (the USB link), on standard input/output or
-' on the tty given with --port=PATH, and logs one line per request on standard error.
+' registers loaded from a register file (lines "address v1 v2 ...", decimal, # starts a comment);
+' coil writes and flash commands are echoed, not kept. It answers frames sent to its address
+' (register 3400) or to 0, or every address with --any-address (the USB link), on standard
+' input/output, and logs one line per request on standard error.
 Module Program
     Private Registers(65535) As UShort
-    Private Coils As New Dictionary(Of Integer, Boolean)
-    Private Flash As New Dictionary(Of UInteger, Byte)
     Private AnyAddress As Boolean
 
     Function Main(ByVal args() As String) As Integer
@@ -15,9 +13,6 @@ Module Program
         For Each Arg As String In args
             If Arg = "--any-address" Then
                 AnyAddress = True
-            ElseIf Arg.StartsWith("--port=") Then
-                Input = New FileStream(Arg.Substring(7), FileMode.Open, FileAccess.ReadWrite)
-                Output = Input
             Else
                 LoadRegisters(Arg)
             End If
@@ -93,22 +88,13 @@ Module Program
                 Next
             Case 5, 6
                 Console.Error.WriteLine("{0:X2} {1} {2}", Frame(1), Start, Value)
-                If Frame(1) = 5 Then Coils(Start) = (Value = &HFF00) Else Registers(Start) = CUShort(Value)
+                If Frame(1) = 6 Then Registers(Start) = CUShort(Value)
                 Reply.AddRange(Frame.Take(6))
             Case 9
-                Dim Field As Integer = CInt(Frame(6)) << 8 Or Frame(7)
-                Console.Error.WriteLine("09 {0} {1}", FlashAddr, Field)
-                If Field = 1 Then
-                    For i As UInteger = FlashAddr And Not 2047UI To (FlashAddr Or 2047UI)
-                        Flash(i) = &HFF
-                    Next
-                End If
+                Console.Error.WriteLine("09 {0} {1}", FlashAddr, CInt(Frame(6)) << 8 Or Frame(7))
                 Reply.AddRange(Frame.Take(8))
             Case &HA
                 Console.Error.WriteLine("0A {0} {1}", FlashAddr, Frame(6))
-                For i As Integer = 0 To Frame(6) - 1
-                    Flash(FlashAddr + CUInt(i)) = Frame(7 + i)
-                Next
                 Reply.AddRange(Frame.Take(7))
         End Select
         Dim Check As Integer = Crc(Reply.ToArray(), Reply.Count)
