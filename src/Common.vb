@@ -339,7 +339,7 @@ openfault:
             Else
                 DeviceData = 120
             End If
-            If DataLeng > DeviceData And FunNum = 3 Then
+            If DataLeng > DeviceData And (FunNum = 3 Or FunNum = 4) Then
                 Sure = DeviceData
             Else
                 Sure = DataLeng
@@ -685,6 +685,7 @@ ErrHandle:
             Catch ex As Exception
                 .DropDownWidth = MaxDL
             End Try
+            g.Dispose()
 
         End With
 
@@ -829,6 +830,7 @@ ErrHandle:
 
 
         Com_Hold = True
+        On Error GoTo eee
 
         Do
 
@@ -852,6 +854,9 @@ ErrHandle:
             Do
 
                 ComCmd.WritePicture = False
+                ' Each packet starts as failed, so a later packet that fails is not reported as
+                ' written because an earlier one was.
+                ReadWritePic = False
                 If Com_Err Then
                     GoTo eee
                 End If
@@ -978,7 +983,7 @@ ReadOK:
                     Calc_CRC(Data(i))
                 Next
 
-                If FunNum = &HA Or (Data(Data.Length - 2) = CRCL And Data(Data.Length - 1) = CRCH) Then
+                If Data(Data.Length - 2) = CRCL And Data(Data.Length - 1) = CRCH Then
                     ReadWritePic = True
                     Exit Do
                 Else
@@ -1089,7 +1094,7 @@ eee:
         End If
         If exceptionFlag And debugException Then
             Try
-                If FileLen(ErrFile) > 512 * 1024 Then '文件大于512K时 备份文件
+                If File.Exists(ErrFile) AndAlso FileLen(ErrFile) > 512 * 1024 Then '文件大于512K时 备份文件
                     FileCopy(ErrFile, ErrFile & Format(Now, "yyyyMMddHHmmss").ToString & ".txt")
                     File.Create(ErrFile).Close()
                 End If

@@ -85,6 +85,9 @@ Module Main_Work
                             System.Threading.Thread.Sleep(50)
 
                         Else
+                            ' A wrong password or a cancelled dialog drops the new address, so
+                            ' the dialog is not shown again on every cycle.
+                            WriteModaddr = 0
                             RaiseEvent Ev_MsgboxShow(Info(info_Text.密码错误或无权操作))
                         End If
 
@@ -481,6 +484,7 @@ Module Main_Work
         InitConfig.CopyTo(ModConfig, 0)
         ' A configured rate that is not in the BaudRate table falls back to 9600.
         If Array.IndexOf(BaudRate, Define._BaudRate) = -1 Then
+            Define._BaudRate = 9600
             COM.BaudRate = 9600
         Else
             COM.BaudRate = Define._BaudRate
@@ -854,7 +858,8 @@ TryagainWrite:
 
         RaiseEvent Ev_ProgressBarShow(-1)
         UI_Set_Exitbutton(False)
-        Return True
+        ' A cancelled write has skipped registers, so it does not count as written.
+        Return CancelFlag = 1
     End Function
    
 End Module

@@ -111,9 +111,12 @@ Friend Module Mod_Event
                     EventRecord(i).EventItem = GetDisplayStr(动作_Info_C, 动作_Info_TW, 动作_Info_E, InData(j) And 255)
                 Case 1
                     EventRecord(i).EventItem = GetDisplayStr(警告_Info_C, 警告_Info_TW, 警告_Info_E, InData(j) And 255)
-                ' Any type other than 0 or 1 takes its item text from the fault table.
-                Case Else
+                Case 2
                     EventRecord(i).EventItem = GetDisplayStr(故障_Info_C, 故障_Info_TW, 故障_Info_E, InData(j) And 255)
+                ' An operation event (type 3), or any other type, has no item table, so its item
+                ' shows as "******", as an unknown item does.
+                Case Else
+                    EventRecord(i).EventItem = "******"
             End Select
 
             '年月

@@ -50,10 +50,11 @@ Module Mod_RWWord
                 Exit Sub
             End If
 
-            ' Five 2 KB pages from ChinesePoint_Addr hold 10240 bytes, room for 426 glyphs. With
-            ' more than 256 defaults only pages 3 and 4 are touched.
-            For i = 0 To 4
-                If ZK.StrDefaultNum > 256 And i < 3 Then Continue For
+            ' Four 2 KB pages from ChinesePoint_Addr up to OtherChar_Addr hold 8192 bytes, room
+            ' for 341 glyphs. With 256 or more defaults, which WriteFlashZK keeps, only page 3 is
+            ' touched.
+            For i = 0 To 3
+                If ZK.StrDefaultNum >= 256 And i < 3 Then Continue For
 #If PrintDebug Then
                 debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "擦除", False)
                 debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "擦除&H803C800 + " & i & " 后2k ", False)
@@ -139,7 +140,7 @@ Module Mod_RWWord
 #If PrintDebug Then
             debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteFlashZK" & "写字符", False)
 #End If
-            If ReadWriteZiKu(0, 10, ZK.OtherChar_Addr, Len(ZK.ByteNum), ZK.ByteNum) = False Then
+            If ReadWriteZiKu(0, 10, ZK.OtherChar_Addr, Len(ZK.ByteNum) / 2, ZK.ByteNum) = False Then
                 WorkNum = 0
                 Exit Sub
             End If
@@ -313,7 +314,7 @@ Module Mod_RWWord
         Dim i, a As Integer
         Dim temp_len As Integer
         '**********计算写入长度，清除指定地址的FLASH*****
-        temp_len = (Len(ZK.MenuString) / 2) / 2048
+        temp_len = (Len(ZK.MenuString) / 2) \ 2048
 
         ' On an exact multiple exactly temp_len pages are erased, e.g. two pages for 4096 bytes.
         If (Len(ZK.MenuString) / 2) Mod 2048 = 0 Then
@@ -353,6 +354,10 @@ Module Mod_RWWord
         '//以下为写入Flash程序
         If ReadWriteZiKu(0, 10, ZK.StringPosition_Addr, (Len(ZK.MenuString) / 2), ZK.MenuString) = False Then
             MsgBox(Info(info_Text.写入数据失败))
+            WorkNum = 0
+            Exit Sub
+        End If
+        If ReadWriteZiKu(0, 9, ZK.StringPosition_Addr, 2) = False Then
             WorkNum = 0
             Exit Sub
         End If
@@ -509,7 +514,7 @@ Module Mod_RWWord
         TempS = ""
         For i = 0 To 19
 
-            If (TempA(i) >= &HFA) Then
+            If (TempA(i) >= &HFA) And i < 19 Then
                 ' Reverses the &HFA00 + position encoding. Bytes &HFB,&H05 give (1 * 256 + 5) + 1
                 ' = 262, the 262nd character of StrWord.
                 TempI = (TempA(i) - &HFA) * 256 + TempA(i + 1) + 1
@@ -521,6 +526,9 @@ Module Mod_RWWord
                 End If
                 ' Skips the second byte of the reference.
                 i = i + 1
+            ElseIf TempA(i) >= &HFA Then
+                ' A reference cut off after its first byte, in the last byte, shows as a space.
+                TempS = TempS & " "
             Else
                 TempS = TempS + Chr(TempA(i))
             End If
@@ -557,6 +565,7 @@ Module Mod_RWWord
         Dim Send_Data_offset As UInt16 = 0
         Dim ByteLen_Temp As Integer = ByteLen
         Com_Hold = True
+        On Error GoTo ZiKuEnd
         Do
             ' Progress rises 3 per frame while writing language strings and 5 otherwise, and stops
             ' advancing once it reaches 95.
@@ -699,10 +708,7 @@ Read:
                 For temp_WriteCounter = 0 To temp_LastReceive.Length - 3
                     Calc_CRC(temp_LastReceive(temp_WriteCounter))
                 Next
-                If FunNum = 10 Then
-                    temp_Res = True
-                    Exit Do
-                ElseIf temp_LastReceive(temp_LastReceive.Length - 2) = CRCL And temp_LastReceive(temp_LastReceive.Length - 1) = CRCH Then
+                If temp_LastReceive(temp_LastReceive.Length - 2) = CRCL And temp_LastReceive(temp_LastReceive.Length - 1) = CRCH Then
                     temp_Res = True
                     Exit Do
                 Else
@@ -723,12 +729,13 @@ Read:
             End If
         Loop
 
+ZiKuEnd:
         If temp_Res = False Then
             ComData_Err = True
         Else
             ComData_Err = False
         End If
-        ' Com_Hold stays True for the whole transfer and is cleared only here.
+        ' Com_Hold stays True for the whole transfer and is cleared only here, also after an error.
         Com_Hold = False
         Return temp_Res
     End Function

@@ -181,7 +181,7 @@ Module Parameter
     ''' </summary>
     Public Str_Day_E() As String = New String() {"1st", "2nd", "3rd", "4th", "5th", _
                                                 "6th", "7th", "8th", "9th", "10th", _
-                                                "11th", "12st", "13nd", "14rd", "15th", _
+                                                "11th", "12th", "13th", "14th", "15th", _
                                                 "16th", "17th", "18th", "19th", "20th", _
                                                 "21st", "22nd", "23rd", "24th", "25th", _
                                                 "26th", "27th", "28th", "29th", "30th", "31st"}

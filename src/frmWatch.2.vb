@@ -76,6 +76,7 @@ Partial Public Class frmWatch
             Me.Button4.Text = "不输出"
             Me.Button6.Text = "不输出"
 
+            Me.GroupBox2.Text = "第一路"
             Me.Label1.Text = "电压过高"
             Me.Label2.Text = "电压过低"
             Me.Label3.Text = "缺相"
@@ -83,6 +84,7 @@ Partial Public Class frmWatch
             Me.Label5.Text = "过频"
             Me.Label6.Text = "欠频"
 
+            Me.GroupBox1.Text = "第二路"
             Me.Label56.Text = "电压过高"
             Me.Label55.Text = "电压过低"
             Me.Label16.Text = "缺相"
@@ -112,6 +114,10 @@ Partial Public Class frmWatch
             Me.Label73.Text = GetStr(UseStr.可编程输出口2)
             Me.Label72.Text = GetStr(UseStr.可编程输出口3)
             Me.Label71.Text = GetStr(UseStr.可编程输出口4)
+            Me.Label34.Text = GetStr(UseStr.发电机组开机)
+            Me.Label35.Text = GetStr(UseStr.QS1合闸控制输出)
+            Me.Label32.Text = GetStr(UseStr.QS2合闸控制输出)
+            Me.Label83.Text = GetStr(UseStr.分闸控制输出)
 
             Me.GroupBox4.Text = "控制器时间"
             Me.GroupBox9.Text = "版本信息"

@@ -133,6 +133,13 @@ Partial Public Class frmWatch
             Label66.Text = "---"
             Label59.Text = "---"
             Label21.Text = "---"
+            ' No alarm is current while the controller is not read.
+            ListBox1.Items.Clear()
+            ListBox2.Items.Clear()
+            Label57.Text = GetStr(UseStr.警告报警) & "(0)"
+            Label10.Text = GetStr(UseStr.故障报警) & "(0)"
+            Label57.BackColor = Color.White
+            Label10.BackColor = Color.White
             Exit Sub
         End If
 
@@ -337,6 +344,7 @@ Partial Public Class frmWatch
             End If
         Else
             Label57.Text = GetStr(UseStr.警告报警) & "(0)"
+            Label57.BackColor = Color.White
         End If
 
         ' The same list is reused for faults and must be empty before they are added.
@@ -390,6 +398,7 @@ Partial Public Class frmWatch
             End If
         Else
             Label10.Text = GetStr(UseStr.故障报警) & "(0)"
+            Label10.BackColor = Color.White
         End If
 
         ' The input captions come from the configured function codes in ModConfig(82) and

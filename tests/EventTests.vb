@@ -5,17 +5,18 @@ Public Class EventTests
 
     <Fact>
     Public Sub TheEventLogShowsTheRecordsNewestFirstAndClearingEmptiesItAndTheController()
-        Dim Records As String = "10000 2 0" & vbLf & "10002 0 3098 2319 1310 220 221 219 0 0 0 500 0 770" & vbLf & "10015 513 3098 2575 0 1 2 3 4 5 6 499 501 514"
+        Dim Records As String = "10000 3 0" & vbLf & "10002 0 3098 2319 1310 220 221 219 0 0 0 500 0 770" & vbLf & "10015 513 3098 2575 0 1 2 3 4 5 6 499 501 514" & vbLf & "10028 769 3098 2831"
         Using Dev As New Device(Device.Identity & Records)
             Dev.Steps(1, 2)
             Dim Page As New Frm_EventLog
             Dim Host As Form = ShowPage(Page)
             Click(Page.BtnRead)
             Dev.Steps(7)
-            Assert.Equal(2, Page.ListView1.Items.Count)
+            Assert.Equal(3, Page.ListView1.Items.Count)
+            Assert.Equal({"操作事件", "******"}, {Page.ListView1.Items(0).Text, Page.ListView1.Items(0).SubItems(1).Text})
             Assert.Equal({"故障事件", "QS1分闸失败", "2026-12-15 10:00:00", "1", "2", "3", "4", "5", "6", "49.9", "50.1", "S1电压正常", "S2电压正常"},
-                         Page.ListView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))
-            Assert.Equal("动作事件", Page.ListView1.Items(1).Text)
+                         Page.ListView1.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))
+            Assert.Equal("动作事件", Page.ListView1.Items(2).Text)
 
             OperatePower = 2
             CloseMessageBox(Sub() Click(Page.BtnClear), DialogResult.Yes)

@@ -4,9 +4,12 @@
 Public Class MainWindowTests
 
     <Fact>
-    Public Sub ANewAddressReachesTheControllerWhichThenAnswersThere()
+    Public Sub ANewAddressReachesTheControllerWhichThenAnswersThereAndACancelledPasswordDropsIt()
         Using Dev As New Device(Device.Identity)
             Dev.Steps(1, 2)
+            WriteModaddr = 9
+            Dim Shown As String = CloseMessageBox(Sub() Dev.Steps(2), DialogResult.Cancel)
+            Dim Kept As Integer = WriteModaddr
             WriteModaddr = 7
             OperatePower = 1
             Dev.Steps(2)
@@ -17,6 +20,8 @@ Public Class MainWindowTests
             Assert.Equal(60, CInt(ModuleData(16)))
             Dev.Stop()
             Assert.Equal({"06 3400 7"}, Dev.Requests("06"))
+            Assert.Contains(Global.HATC60.My.MyProject.Forms.InPW.Text, Shown)
+            Assert.Equal({Info(info_Text.密码错误或无权操作), "0"}, {Dev.Messages.First, CStr(Kept)})
         End Using
     End Sub
 
