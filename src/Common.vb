@@ -830,7 +830,7 @@ ErrHandle:
 
 
         Com_Hold = True
-        On Error GoTo eee
+        On Error GoTo ErrHandle
 
         Do
 
@@ -858,7 +858,7 @@ ErrHandle:
                 ' written because an earlier one was.
                 ReadWritePic = False
                 If Com_Err Then
-                    GoTo eee
+                    GoTo ErrHandle
                 End If
 
                 If FunNum = &H9 Then ' ----------> 写图片准备
@@ -921,7 +921,7 @@ ErrHandle:
                     If USB_HID.WriteReport(Data) Then
                         ' 发送成功
                     Else
-                        GoTo eee
+                        GoTo ErrHandle
                     End If
                 Else
 
@@ -969,7 +969,7 @@ ErrHandle:
                         COM.Read(Data, 0, Data.Length)
                     Else
                         ReTryNum = ReTryNum - 1
-                        If ReTryNum <= 0 Then GoTo eee
+                        If ReTryNum <= 0 Then GoTo ErrHandle
                         Continue Do
                     End If
                 End If
@@ -990,7 +990,7 @@ ReadOK:
 
                     ReTryNum = ReTryNum - 1
                     If ReTryNum <= 0 Then
-                        GoTo eee
+                        GoTo ErrHandle
                     End If
                     Continue Do
 
@@ -1005,7 +1005,7 @@ ReadOK:
 
 
         Loop
-eee:
+ErrHandle:
         If ReadWritePic = False Then
             ComData_Err = True
         Else

@@ -123,8 +123,8 @@ Module Define
     ''' </summary>
     Public ModuleData(18) As UInt16
     Public FirstConnect As Boolean
-    Public RemoteContorlFlag As Int16 = 1
-    Public RemoteContorlValue As Int16 = 1
+    Public RemoteControlFlag As Int16 = 1
+    Public RemoteControlValue As Int16 = 1
     Public TestConnect As Boolean = False
     Public WriteModaddr As Byte = 0
 

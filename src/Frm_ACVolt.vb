@@ -1,15 +1,15 @@
 Public Class Frm_ACVolt
 
-    Private Sub Frm_Gen2_Volt_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
+    Private Sub Frm_ACVolt_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
 
     End Sub
 
-    Private Sub Frm_Gen2_Volt_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Frm_ACVolt_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Edits reach the table here on close, not as each value changes.
         WriteValue()
     End Sub
 
-    Private Sub Frm_Gen2_Volt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Frm_ACVolt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Linguister()
         ReadValue()
     End Sub

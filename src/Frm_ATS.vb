@@ -1,15 +1,15 @@
 Public Class Frm_ATS
 
-    Private Sub Frm_Timers_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
+    Private Sub Frm_ATS_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
     End Sub
 
-    Private Sub Frm_Timers_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub Frm_ATS_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Closing always writes every control back into IndataConfig, changed or not.
         WriteValue()
     End Sub
 
 
-    Private Sub Frm_Timers_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_ATS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Linguister()
         Common.ComboBoxAddItems(ComboBox1, Parameter.ATSType_C, Parameter.ATSType_TW, Parameter.ATSType_E)
         Common.ComboBoxAddItems(ComboBox2, Parameter.ATSZTZF_C, Parameter.ATSZTZF_TW, Parameter.ATSZTZF_E)

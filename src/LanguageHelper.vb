@@ -17,39 +17,39 @@ Public Class LanguageHelper
             ' controls with no entry keep their current values.
             Dim resources As ComponentResourceManager = New ComponentResourceManager(frm.GetType)
             resources.ApplyResources(frm, "$this")
-            ApplyResouce(frm, resources)
+            ApplyResource(frm, resources)
             Return True
         Catch ex As Exception
             Return False
         End Try
     End Function
 
-    Private Shared Sub ApplyResouce(
+    Private Shared Sub ApplyResource(
         ByVal control As Control,
         ByVal res As ComponentResourceManager)
         For Each c As Control In control.Controls
             res.ApplyResources(c, c.Name)
-            ApplyResouce(c, res)
+            ApplyResource(c, res)
             ' ToolStrip items are not in Controls, so menus and status strips need their own walk;
             ' the cast selects the ToolStrip overload.
             If (c.GetType Is GetType(ToolStrip) _
             Or c.GetType.IsSubclassOf(GetType(ToolStrip))) Then
-                ApplyResouce(CType(c, ToolStrip), res)
+                ApplyResource(CType(c, ToolStrip), res)
             End If
         Next
     End Sub
 
-    Private Shared Sub ApplyResouce(
+    Private Shared Sub ApplyResource(
         ByVal toolstrip As ToolStrip,
         ByVal resources As ComponentResourceManager)
         If (toolstrip.Items.Count > 0) Then
             For Each item As ToolStripItem In toolstrip.Items
-                ApplyResouce(item, resources)
+                ApplyResource(item, resources)
             Next
         End If
     End Sub
 
-    Private Shared Sub ApplyResouce(
+    Private Shared Sub ApplyResource(
         ByVal item As ToolStripItem,
         ByVal resources As ComponentResourceManager)
         resources.ApplyResources(item, item.Name)
@@ -59,7 +59,7 @@ Public Class LanguageHelper
             Dim toolStripMenuItem As ToolStripDropDownItem = CType(item, ToolStripDropDownItem)
             If (toolStripMenuItem.DropDownItems.Count > 0) Then
                 For Each dropdownitem As ToolStripItem In toolStripMenuItem.DropDownItems
-                    ApplyResouce(dropdownitem, resources)
+                    ApplyResource(dropdownitem, resources)
                 Next
             End If
         End If

@@ -326,11 +326,11 @@ Module Main_Work
                         Exit Sub
                     End If
                     debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString + "@@@@@@@@@@@@@@@@@@发送遥控命令")
-                    ' RemoteContorlFlag selects the command: 0 sends a coil write with value 0, -1
-                    ' writes RemoteContorlValue to register RemoteControl − 1, and any other value
+                    ' RemoteControlFlag selects the command: 0 sends a coil write with value 0, -1
+                    ' writes RemoteControlValue to register RemoteControl − 1, and any other value
                     ' sends a coil write with &HFF00. For example, RemoteControl = 3 targets coil
                     ' 15002.
-                    If RemoteContorlFlag = 0 Then
+                    If RemoteControlFlag = 0 Then
                         If comFlag = 1 Or comFlag = 3 Then
                             RaiseEvent Ev_MsgboxShow(Info(info_Text.遥控不使能))
                         Else
@@ -342,11 +342,11 @@ Module Main_Work
                             End If
                         End If
 
-                    ElseIf RemoteContorlFlag = -1 Then
+                    ElseIf RemoteControlFlag = -1 Then
                         If comFlag = 2 Or comFlag = 3 Then
                             RaiseEvent Ev_MsgboxShow(Info(info_Text.遥调不使能))
                         Else
-                            If Not (ReadWriteData(ModAddr, 6, ComCmd.RemoteControl - 1, CUShort(RemoteContorlValue), 0, -1, 100)) Then
+                            If Not (ReadWriteData(ModAddr, 6, ComCmd.RemoteControl - 1, CUShort(RemoteControlValue), 0, -1, 100)) Then
                                 WorkNum = 0
                                 Exit Sub
                             End If
@@ -364,7 +364,7 @@ Module Main_Work
 
                     ' Resets the selector so that the next command defaults to the &HFF00 coil
                     ' write unless it is set again.
-                    RemoteContorlFlag = 1
+                    RemoteControlFlag = 1
                     ComCmd.RemoteControl = 0
                 Case 10 '写Flash 清除
                     If ComCmd.WriteClearFlash Then
@@ -597,7 +597,7 @@ Module Main_Work
     Function ReadModConfig(ByRef Data1() As UInt16, Optional ByVal WriteConfigNow As Boolean = False) As Boolean
         Dim dataLength As UInt16
         Dim InitFlag As Boolean = False
-        Dim hehe As UInt16
+        Dim RegValue As UInt16
         RaiseEvent Ev_ProgressBarShow(5)
         '读操作闭锁
 
@@ -612,10 +612,10 @@ Module Main_Work
                 RaiseEvent Ev_ProgressBarShow(20)
             End If
             InData.CopyTo(Data1, 0)
-            Dim dede As Integer = 0
-            For Each hehe In InData
-                debugPrint(2000L + dede & vbTab & hehe)
-                dede = dede + 1
+            Dim RegOffset As Integer = 0
+            For Each RegValue In InData
+                debugPrint(2000L + RegOffset & vbTab & RegValue)
+                RegOffset = RegOffset + 1
             Next
         Else
             RaiseEvent Ev_ProgressBarShow(-1)
@@ -636,10 +636,10 @@ Module Main_Work
                 RaiseEvent Ev_ProgressBarShow(30)
             End If
             InData.CopyTo(Data1, 28)
-            Dim dede As Integer = 0
-            For Each hehe In InData
-                debugPrint(2200L + dede & vbTab & hehe)
-                dede = dede + 1
+            Dim RegOffset As Integer = 0
+            For Each RegValue In InData
+                debugPrint(2200L + RegOffset & vbTab & RegValue)
+                RegOffset = RegOffset + 1
             Next
         Else
             RaiseEvent Ev_ProgressBarShow(-1)
@@ -654,10 +654,10 @@ Module Main_Work
                 RaiseEvent Ev_ProgressBarShow(50)
             End If
             InData.CopyTo(Data1, 28 + 11)
-            Dim dede As Integer = 0
-            For Each hehe In InData
-                debugPrint(2400L + dede & vbTab & hehe)
-                dede = dede + 1
+            Dim RegOffset As Integer = 0
+            For Each RegValue In InData
+                debugPrint(2400L + RegOffset & vbTab & RegValue)
+                RegOffset = RegOffset + 1
             Next
         Else
             RaiseEvent Ev_ProgressBarShow(-1)
@@ -672,10 +672,10 @@ Module Main_Work
                 RaiseEvent Ev_ProgressBarShow(60)
             End If
             InData.CopyTo(Data1, 28 + 11 + 20)
-            Dim dede As Integer = 0
-            For Each hehe In InData
-                debugPrint(2600L + dede & vbTab & hehe)
-                dede = dede + 1
+            Dim RegOffset As Integer = 0
+            For Each RegValue In InData
+                debugPrint(2600L + RegOffset & vbTab & RegValue)
+                RegOffset = RegOffset + 1
             Next
         Else
             RaiseEvent Ev_ProgressBarShow(-1)
@@ -689,10 +689,10 @@ Module Main_Work
                 RaiseEvent Ev_ProgressBarShow(90)
             End If
             InData.CopyTo(Data1, 28 + 11 + 20 + 23)
-            Dim dede As Integer = 0
-            For Each hehe In InData
-                debugPrint(3000L + dede & vbTab & hehe)
-                dede = dede + 1
+            Dim RegOffset As Integer = 0
+            For Each RegValue In InData
+                debugPrint(3000L + RegOffset & vbTab & RegValue)
+                RegOffset = RegOffset + 1
             Next
 
         Else
@@ -707,10 +707,10 @@ Module Main_Work
                 RaiseEvent Ev_ProgressBarShow(95)
             End If
             InData.CopyTo(Data1, 28 + 11 + 20 + 23 + 4)
-            Dim dede As Integer = 0
-            For Each hehe In InData
-                debugPrint(3200L + dede & vbTab & hehe)
-                dede = dede + 1
+            Dim RegOffset As Integer = 0
+            For Each RegValue In InData
+                debugPrint(3200L + RegOffset & vbTab & RegValue)
+                RegOffset = RegOffset + 1
             Next
         Else
             RaiseEvent Ev_ProgressBarShow(-1)
@@ -724,10 +724,10 @@ Module Main_Work
                 RaiseEvent Ev_ProgressBarShow(98)
             End If
             InData.CopyTo(Data1, 28 + 11 + 20 + 23 + 4 + 8)
-            Dim dede As Integer = 0
-            For Each hehe In InData
-                debugPrint(3400L + dede & vbTab & hehe)
-                dede = dede + 1
+            Dim RegOffset As Integer = 0
+            For Each RegValue In InData
+                debugPrint(3400L + RegOffset & vbTab & RegValue)
+                RegOffset = RegOffset + 1
             Next
         Else
             RaiseEvent Ev_ProgressBarShow(-1)

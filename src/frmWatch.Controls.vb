@@ -382,13 +382,13 @@ Partial Public Class frmWatch
         ' then WorkNum = 8. Keep WorkNum last so the flag and code are already in place when it
         ' changes. Codes 13 to 16 belong to the four ON/OFF button pairs, one code per pair, with
         ' flag 1 for ON and 0 for OFF.
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 13
         WorkNum = 8
     End Sub
 
     Private Sub Btn_12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_12.Click
-        RemoteContorlFlag = 0
+        RemoteControlFlag = 0
         ComCmd.RemoteControl = 13
         WorkNum = 8
     End Sub
@@ -397,13 +397,13 @@ Partial Public Class frmWatch
     ''' The second output pair uses code 14.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 14
         WorkNum = 8
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
-        RemoteContorlFlag = 0
+        RemoteControlFlag = 0
         ComCmd.RemoteControl = 14
         WorkNum = 8
     End Sub
@@ -412,13 +412,13 @@ Partial Public Class frmWatch
     ''' The third output pair uses code 15.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 15
         WorkNum = 8
     End Sub
 
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
-        RemoteContorlFlag = 0
+        RemoteControlFlag = 0
         ComCmd.RemoteControl = 15
         WorkNum = 8
     End Sub
@@ -427,13 +427,13 @@ Partial Public Class frmWatch
     ''' The fourth output pair uses code 16.
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 16
         WorkNum = 8
     End Sub
 
     Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
-        RemoteContorlFlag = 0
+        RemoteControlFlag = 0
         ComCmd.RemoteControl = 16
         WorkNum = 8
     End Sub
@@ -459,20 +459,20 @@ Partial Public Class frmWatch
         ' PictureBox68 and PictureBox69 both send code 5, and only the flag tells them apart. Flag
         ' 0 is this one, with the "manual" tooltip, and flag 1 is PictureBox69, with the "Auto"
         ' tooltip.
-        RemoteContorlFlag = 0
+        RemoteControlFlag = 0
         ComCmd.RemoteControl = 5
         WorkNum = 8
     End Sub
 
     Private Sub PictureBox69_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox69.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 5
         WorkNum = 8
     End Sub
 
     Private Sub PictureBox70_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox70.Click
         ' Reset sends code 8 with flag 1.
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 8
         WorkNum = 8
     End Sub
@@ -481,7 +481,7 @@ Partial Public Class frmWatch
     ''' This handler is shared by the picture boxes through sender, so it must not refer to a
     ''' specific box.
     ''' </summary>
-    Private Sub PictureBox7_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox68.MouseEnter, PictureBox69.MouseEnter, PictureBox70.MouseEnter
+    Private Sub PictureBox68_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox68.MouseEnter, PictureBox69.MouseEnter, PictureBox70.MouseEnter
         Dim sp As PictureBox
 
         sp = DirectCast(sender, PictureBox)
@@ -500,7 +500,7 @@ Partial Public Class frmWatch
 
     End Sub
 
-    Private Sub PictureBox7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox68.MouseLeave, PictureBox69.MouseLeave, PictureBox70.MouseLeave
+    Private Sub PictureBox68_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox68.MouseLeave, PictureBox69.MouseLeave, PictureBox70.MouseLeave
         Dim sp As PictureBox
 
         sp = DirectCast(sender, PictureBox)
@@ -562,13 +562,13 @@ Partial Public Class frmWatch
     ''' S1 priority sends code 6, and S2 priority in Label88 sends code 7, both with flag 1.
     ''' </summary>
     Private Sub Label87_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label87.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 6
         WorkNum = 8
     End Sub
 
     Private Sub Label88_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label88.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 7
         WorkNum = 8
     End Sub
@@ -584,26 +584,26 @@ Partial Public Class frmWatch
     ''' sends flag 1.
     ''' </summary>
     Private Sub Label19_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label19.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 9
         WorkNum = 8
     End Sub
 
     Private Sub Label23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label23.Click
 
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 10
         WorkNum = 8
     End Sub
 
     Private Sub Label9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label9.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 11
         WorkNum = 8
     End Sub
 
     Private Sub Label11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label11.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 12
         WorkNum = 8
     End Sub
@@ -613,19 +613,19 @@ Partial Public Class frmWatch
     ''' 1.
     ''' </summary>
     Private Sub Label12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label12.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 1
         WorkNum = 8
     End Sub
 
     Private Sub Label17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label17.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 2
         WorkNum = 8
     End Sub
 
     Private Sub Label18_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label18.Click
-        RemoteContorlFlag = 1
+        RemoteControlFlag = 1
         ComCmd.RemoteControl = 3
         WorkNum = 8
     End Sub

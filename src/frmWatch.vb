@@ -465,7 +465,7 @@ Partial Public Class frmWatch
         ToolTip1.SetToolTip(sender, Str)
     End Sub
 
-    Private Sub PicLed4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLed1.MouseLeave, PicLed2.MouseLeave
+    Private Sub PicLed2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicLed1.MouseLeave, PicLed2.MouseLeave
         ToolTip1.Hide(sender)
     End Sub
 
