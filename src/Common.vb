@@ -117,7 +117,6 @@ Module Common
         End Using
     End Sub
     Public Function SaveFile(ByVal FileName As String) As Boolean
-        Dim i As Integer
         SaveFile = False
         If Len(FileName) < 5 Then
             Exit Function
@@ -177,7 +176,6 @@ Module Common
         writer.WriteEndElement()
     End Sub
     Public Function LoadConfigs(ByVal FileName As String) As Boolean
-        Dim i As Integer
         Dim xmlDoc As XmlDocument = New XmlDocument
         LoadConfigs = True
         Try
@@ -301,7 +299,7 @@ openfault:
         debugPrint("#############")
 
 
-        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteData功能码" & FunNum & "起始地址" & vbTab & StartAddr & "长度" & DataLeng)
+        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteData功能码" & FunNum & "起始地址" & vbTab & StartAddr & "长度" & DataLeng)
 
         Dim Data() As Byte
         Dim DeviceData As UShort
@@ -360,7 +358,7 @@ openfault:
                 End If
             End If
             Do
-                If ReTryNum < 3 Then debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteData的ReTryNum值是" & ReTryNum)
+                If ReTryNum < 3 Then debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteData的ReTryNum值是" & ReTryNum)
                 Threading.Thread.Sleep(100)
 
                 ReadWriteData = False
@@ -422,11 +420,11 @@ openfault:
                 Data(6) = CRCL
                 Data(7) = CRCH
 
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteData" & IIf(Define.USB_Com, "USB", "COM") & "发送数据" & vbTab & ByteArray2HexString(Data))
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteData" & IIf(Define.USB_Com, "USB", "COM") & "发送数据" & vbTab & ByteArray2HexString(Data))
 
                 If Define.USB_Com Then
                     If USB_HID.WriteReport(Data) = 0 Then
-                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteDataUSB发送数据失败")
+                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteDataUSB发送数据失败")
                         GoTo ErrHandle
                     End If
 
@@ -452,7 +450,7 @@ openfault:
 
                         End If
                         If Now.Ticks - TmpLong > 10000000 Then
-                            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "数据失败Usb超时接收")
+                            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "数据失败Usb超时接收")
                             GoTo ReadOK
                         End If
 
@@ -467,17 +465,17 @@ openfault:
                         COM.Read(Data, 0, ByteNum)
                     Else
                         ReTryNum = ReTryNum - 1
-                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "数据失败Com口没有回数据")
+                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "数据失败Com口没有回数据")
                         If ReTryNum <= 0 Then GoTo ErrHandle
 
                         GoTo NextTime
                     End If
                 End If
 ReadOK:
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteData收到数据" &
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteData收到数据" &
                     vbTab & ByteArray2HexString(Data))
                 If ReTryNum < 3 Then
-                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteData的ReTryNum值是" & ReTryNum)
+                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteData的ReTryNum值是" & ReTryNum)
                 End If
 
                 CRCH = &HFF
@@ -504,9 +502,9 @@ ReadOK:
                     End If
                 End If
                 If ReadWriteData Then
-                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "校验成功")
+                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "校验成功")
                 Else
-                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "校验失败#######################################################################################################################")
+                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "校验失败#######################################################################################################################")
                 End If
                 If ReadWriteData = True Then Exit Do
                 ReTryNum = ReTryNum - 1
@@ -810,7 +808,7 @@ ErrHandle:
 
         debugPrint("#######开机界面操作")
 
-        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWritePic功能码" & FunNum & "起始地址" & vbTab & StartAddr & "长度" & ByteLen & "内容" & ByteStr)
+        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWritePic功能码" & FunNum & "起始地址" & vbTab & StartAddr & "长度" & ByteLen & "内容" & ByteStr)
 
         ReDim Data(0)
         LastDL = 0
@@ -915,7 +913,7 @@ ErrHandle:
                     debugPrint("TotalDL数值" & LenS)
                 End If
 
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWritePic发送数据" & vbTab & ByteArray2HexString(Data))
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWritePic发送数据" & vbTab & ByteArray2HexString(Data))
 
                 If USB_Com Then
                     If USB_HID.WriteReport(Data) Then
@@ -944,7 +942,7 @@ ErrHandle:
                         If USB_HID.ReadReport(Data) Then
                             If Data(1) = 0 And Data(2) = 0 And Data(3) = 0 And Data(4) = 0 And Data(5) = 0 And Data(6) = 0 Then
                                 System.Threading.Thread.Sleep(200)
-                                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWritePic 收到全0数据, 则等待200ms再接收一次")
+                                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWritePic 收到全0数据, 则等待200ms再接收一次")
                                 USB_HID.ReadReport(Data)
                             End If
                             GoTo ReadOK
@@ -974,7 +972,7 @@ ErrHandle:
                     End If
                 End If
 ReadOK:
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWritePic收到数据" & vbTab & ByteArray2HexString(Data))
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWritePic收到数据" & vbTab & ByteArray2HexString(Data))
 
                 CRCH = &HFF
                 CRCL = &HFF
@@ -1095,13 +1093,13 @@ ErrHandle:
         If exceptionFlag And debugException Then
             Try
                 If File.Exists(ErrFile) AndAlso FileLen(ErrFile) > 512 * 1024 Then '文件大于512K时 备份文件
-                    FileCopy(ErrFile, ErrFile & Format(Now, "yyyyMMddHHmmss").ToString & ".txt")
+                    FileCopy(ErrFile, ErrFile & Format(Now, "yyyyMMddHHmmss") & ".txt")
                     File.Create(ErrFile).Close()
                 End If
                 File.AppendAllText(ErrFile, msg & vbNewLine)
                 If File.Exists(LogFile) Then
                     If FileLen(LogFile) > 512 * 1024 Then '文件大于512K时 备份文件
-                        FileCopy(LogFile, LogFile & Format(Now, "yyyyMMddHHmmss").ToString & ".txt")
+                        FileCopy(LogFile, LogFile & Format(Now, "yyyyMMddHHmmss") & ".txt")
                         File.Create(LogFile).Close()
                     End If
                     File.AppendAllText(LogFile, msg & vbNewLine)
@@ -1116,7 +1114,7 @@ ErrHandle:
             Try
                 If File.Exists(LogFile) Then '调试时才记录Log
                     If FileLen(LogFile) > 512 * 1024 Then '文件大于512K时 备份文件
-                        FileCopy(LogFile, LogFile & Format(Now, "yyyyMMddHHmmss").ToString & ".txt")
+                        FileCopy(LogFile, LogFile & Format(Now, "yyyyMMddHHmmss") & ".txt")
                         File.Create(LogFile).Close()
                     End If
                     File.AppendAllText(LogFile, msg & vbNewLine)

@@ -325,7 +325,7 @@ Module Main_Work
                     If ComCmd.RemoteControl = 0 Then
                         Exit Sub
                     End If
-                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString + "@@@@@@@@@@@@@@@@@@发送遥控命令")
+                    debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") + "@@@@@@@@@@@@@@@@@@发送遥控命令")
                     ' RemoteControlFlag selects the command: 0 sends a coil write with value 0, -1
                     ' writes RemoteControlValue to register RemoteControl − 1, and any other value
                     ' sends a coil write with &HFF00. For example, RemoteControl = 3 targets coil
@@ -596,7 +596,6 @@ Module Main_Work
     ''' </summary>
     Function ReadModConfig(ByRef Data1() As UInt16, Optional ByVal WriteConfigNow As Boolean = False) As Boolean
         Dim dataLength As UInt16
-        Dim InitFlag As Boolean = False
         Dim RegValue As UInt16
         RaiseEvent Ev_ProgressBarShow(5)
         '读操作闭锁
@@ -744,7 +743,6 @@ Module Main_Work
     ''' other entries of Data1 are left unchanged.
     ''' </summary>
     Function ReadMonitorConfig(ByRef Data1() As UInt16) As Boolean
-        Dim InitFlag As Boolean = False
        
 
         If ReadWriteData(ModAddr, 3, 2000, 28, 0, -1, 100) Then

@@ -84,7 +84,7 @@ Friend Module Mod_Event
 
         ' Reads the two header registers: the event count first, then the buffer pointer.
         If ReadWriteData(ModAddr, 3, EventAddr, 2, 0, -1, 100) = False Then
-            Return (False)
+            Return False
         End If
         u = InData(0)       '事件数
         iRecPoint = InData(1)      '指针
@@ -92,13 +92,13 @@ Friend Module Mod_Event
         ' not raised.
         If u = 0 Then
             ReDim EventRecord(0)
-            Return (True)
+            Return True
         End If
         ReDim EventRecord(u - 1)
         ' The records follow the header, so the block starts at EventAddr + 2 and is count × 13
         ' registers long.
         If ReadWriteData(ModAddr, 3, EventAddr + 2, CUShort(iRecCount * u), 0, 10, 90) = False Then
-            Return (False)
+            Return False
         End If
 
         i = 0
@@ -125,12 +125,12 @@ Friend Module Mod_Event
                                              & " " & Strings.Right(Strings.Format(InData(j + 2) >> 8, "00"), 2) & ":" & Strings.Right(Strings.Format(InData(j + 3) And 255, "00"), 2) & ":" & Strings.Right(Strings.Format(InData(j + 3) >> 8, "00"), 2)
 
 
-            EventRecord(i).VA1 = CStr(CUInt(InData(j + 4)))
-            EventRecord(i).VB1 = CStr(CUInt(InData(j + 5)))
-            EventRecord(i).VC1 = CStr(CUInt(InData(j + 6)))
-            EventRecord(i).VA2 = CStr(CUInt(InData(j + 7)))
-            EventRecord(i).VB2 = CStr(CUInt(InData(j + 8)))
-            EventRecord(i).VC2 = CStr(CUInt(InData(j + 9)))
+            EventRecord(i).VA1 = CStr(InData(j + 4))
+            EventRecord(i).VB1 = CStr(InData(j + 5))
+            EventRecord(i).VC1 = CStr(InData(j + 6))
+            EventRecord(i).VA2 = CStr(InData(j + 7))
+            EventRecord(i).VB2 = CStr(InData(j + 8))
+            EventRecord(i).VC2 = CStr(InData(j + 9))
 
             ' Frequencies are stored in tenths, so 500 is shown as "50.0".
             EventRecord(i).Frequency1 = Strings.Format(InData(j + 10) / 10, "0.0")
@@ -169,13 +169,13 @@ Friend Module Mod_Event
         ' This write uses device address 0 instead of ModAddr. The count register is zeroed first,
         ' so if the pointer write then fails, the pointer keeps its old value.
         If ReadWriteData(0, 6, EventAddr, 0, 0, -1, 100) = False Then
-            Return (False)
+            Return False
         End If
         If ReadWriteData(0, 6, EventAddr + 1, 0, 0, -1, 100) = False Then
-            Return (False)
+            Return False
         End If
         RaiseEvent Clear_Event()
-        Return (True)
+        Return True
     End Function
 
 #End Region

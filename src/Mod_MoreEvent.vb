@@ -199,15 +199,15 @@ Module Mod_MoreEvent
                 tmpEventChoice = CByte(InData(0))
                 ' The code byte is passed with all three language lists, so they must keep the
                 ' same order and length. This 821 order differs from the 830 lists.
-                MoreEventRecord_Big(k).EventType = CStr((GetDisplayStr(MoreEvent_821_C, MoreEvent_821_TW, MoreEvent_821_E, tmpEventChoice)))
+                MoreEventRecord_Big(k).EventType = CStr(GetDisplayStr(MoreEvent_821_C, MoreEvent_821_TW, MoreEvent_821_E, tmpEventChoice))
                 ' Header register 1 holds the year in its low byte and the month in its high byte;
                 ' register 2 holds day (low) and hour (high); register 3 holds minute (low) and
                 ' second (high). Right(…, 2) keeps only the last two digits, so a year byte of 124
                 ' shows as "24".
-                MoreEventRecord_Big(k).EventDate = "20" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(InData(1) Mod 256, "00"), 2) + "-" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(CUShort(InData(1)) >> 8, "00"), 2) + "-" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(InData(2) Mod 256, "00"), 2)
+                MoreEventRecord_Big(k).EventDate = "20" + VB.Right(VB.Format(InData(1) Mod 256, "00"), 2) + "-" + VB.Right(VB.Format(InData(1) >> 8, "00"), 2) + "-" + VB.Right(VB.Format(InData(2) Mod 256, "00"), 2)
                 ' No Right() here, so a byte above 99 shows three digits. For example, register 3
                 ' = &H1E0F gives ":15:30".
-                MoreEventRecord_Big(k).EventTime = Microsoft.VisualBasic.Format(CUShort(InData(2)) >> 8, "00") + ":" + Microsoft.VisualBasic.Format(InData(3) Mod 256, "00") + ":" + Microsoft.VisualBasic.Format(CUShort(InData(3)) >> 8, "00")
+                MoreEventRecord_Big(k).EventTime = VB.Format(InData(2) >> 8, "00") + ":" + VB.Format(InData(3) Mod 256, "00") + ":" + VB.Format(InData(3) >> 8, "00")
                 ' This is the record's first register. ReadMoreEventlog_Small adds 4 to skip the
                 ' type and time header.
                 MoreEventRecord_Big(k).MoreEvent_SmallAddr = CUInt(MoreEventAddr + 2 + MoreEventRecSize * k)
@@ -254,9 +254,9 @@ Module Mod_MoreEvent
                 If Ret = False Then Return False
                 SetProgressBarValue(40 + 50 * (k + 1) \ j)
                 tmpEventChoice = CByte(InData(0))
-                MoreEventRecord_Big(k).EventType = CStr((GetDisplayStr(MoreEvent_830_C, MoreEvent_830_TW, MoreEvent_830_E, tmpEventChoice)))
-                MoreEventRecord_Big(k).EventDate = "20" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(InData(1) Mod 256, "00"), 2) + "-" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(CUShort(InData(1)) >> 8, "00"), 2) + "-" + Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Format(InData(2) Mod 256, "00"), 2)
-                MoreEventRecord_Big(k).EventTime = Microsoft.VisualBasic.Format(CUShort(InData(2)) >> 8, "00") + ":" + Microsoft.VisualBasic.Format(InData(3) Mod 256, "00") + ":" + Microsoft.VisualBasic.Format(CUShort(InData(3)) >> 8, "00")
+                MoreEventRecord_Big(k).EventType = CStr(GetDisplayStr(MoreEvent_830_C, MoreEvent_830_TW, MoreEvent_830_E, tmpEventChoice))
+                MoreEventRecord_Big(k).EventDate = "20" + VB.Right(VB.Format(InData(1) Mod 256, "00"), 2) + "-" + VB.Right(VB.Format(InData(1) >> 8, "00"), 2) + "-" + VB.Right(VB.Format(InData(2) Mod 256, "00"), 2)
+                MoreEventRecord_Big(k).EventTime = VB.Format(InData(2) >> 8, "00") + ":" + VB.Format(InData(3) Mod 256, "00") + ":" + VB.Format(InData(3) >> 8, "00")
                 MoreEventRecord_Big(k).MoreEvent_SmallAddr = CUInt(MoreEventAddr + 2 + MoreEventRecSize * k)
             Next k
             SetProgressBarValue(95)
@@ -313,19 +313,19 @@ Module Mod_MoreEvent
                 MoreEventRecord_Small_821(i).VC2 = IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.VC2) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.VC2)))
 
                 ' Currents are in tenths: raw 123 gives "12.3".
-                MoreEventRecord_Small_821(i).IA = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.IA) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.IA))) / 10, "0.0")
-                MoreEventRecord_Small_821(i).IB = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.IB) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.IB))) / 10, "0.0")
-                MoreEventRecord_Small_821(i).IC = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.IC) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.IC))) / 10, "0.0")
+                MoreEventRecord_Small_821(i).IA = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.IA) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.IA))) / 10, "0.0")
+                MoreEventRecord_Small_821(i).IB = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.IB) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.IB))) / 10, "0.0")
+                MoreEventRecord_Small_821(i).IC = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.IC) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.IC))) / 10, "0.0")
 
                 ' Frequency and power factor are in hundredths: raw 5001 gives "50.01".
-                MoreEventRecord_Small_821(i).频率1 = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.频率1) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.频率1))) / 100, "0.00")
-                MoreEventRecord_Small_821(i).频率2 = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.频率2) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.频率2))) / 100, "0.00")
+                MoreEventRecord_Small_821(i).频率1 = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.频率1) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.频率1))) / 100, "0.00")
+                MoreEventRecord_Small_821(i).频率2 = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.频率2) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.频率2))) / 100, "0.00")
 
-                MoreEventRecord_Small_821(i).功率因数 = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.功率因数) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.功率因数))) / 100, "0.00")
+                MoreEventRecord_Small_821(i).功率因数 = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.功率因数) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.功率因数))) / 100, "0.00")
                 ' The 32-bit raw value is high × 65536 + low before Cint32 and the divide by 10;
                 ' for example, high 1 and low 10 give 65546. If only one half reads 0xFFFF, just
                 ' that half counts as 0.
-                MoreEventRecord_Small_821(i).功率 = Microsoft.VisualBasic.Format(Cint32((IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_高位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_高位))) * 65536.0 + IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_低位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_低位))))) / 10, "0.0")
+                MoreEventRecord_Small_821(i).功率 = VB.Format(Cint32((IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_高位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_高位))) * 65536.0 + IIf(InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_低位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_821.功率_低位))))) / 10, "0.0")
 
                 ' The low byte of the status register indexes the S1 list and the high byte the S2
                 ' list. 0xFFFF in the whole register sets both statuses to "0" rather than a list
@@ -361,16 +361,16 @@ Module Mod_MoreEvent
                 MoreEventRecord_Small_830(i).VB3 = IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.VB3) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.VB3)))
                 MoreEventRecord_Small_830(i).VC3 = IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.VC3) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.VC3)))
 
-                MoreEventRecord_Small_830(i).IA = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.IA) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.IA))) / 10, "0.0")
-                MoreEventRecord_Small_830(i).IB = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.IB) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.IB))) / 10, "0.0")
-                MoreEventRecord_Small_830(i).IC = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.IC) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.IC))) / 10, "0.0")
+                MoreEventRecord_Small_830(i).IA = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.IA) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.IA))) / 10, "0.0")
+                MoreEventRecord_Small_830(i).IB = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.IB) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.IB))) / 10, "0.0")
+                MoreEventRecord_Small_830(i).IC = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.IC) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.IC))) / 10, "0.0")
 
-                MoreEventRecord_Small_830(i).频率1 = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.频率1) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.频率1))) / 100, "0.00")
-                MoreEventRecord_Small_830(i).频率2 = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.频率2) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.频率2))) / 100, "0.00")
-                MoreEventRecord_Small_830(i).频率3 = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.频率3) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.频率3))) / 100, "0.00")
+                MoreEventRecord_Small_830(i).频率1 = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.频率1) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.频率1))) / 100, "0.00")
+                MoreEventRecord_Small_830(i).频率2 = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.频率2) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.频率2))) / 100, "0.00")
+                MoreEventRecord_Small_830(i).频率3 = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.频率3) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.频率3))) / 100, "0.00")
 
-                MoreEventRecord_Small_830(i).功率因数 = Microsoft.VisualBasic.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.功率因数) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.功率因数))) / 100, "0.00")
-                MoreEventRecord_Small_830(i).功率 = Microsoft.VisualBasic.Format(Cint32((IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_高位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_高位))) * 65536.0 + IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_低位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_低位))))) / 10, "0.0")
+                MoreEventRecord_Small_830(i).功率因数 = VB.Format(IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.功率因数) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.功率因数))) / 100, "0.00")
+                MoreEventRecord_Small_830(i).功率 = VB.Format(Cint32((IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_高位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_高位))) * 65536.0 + IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_低位) = &HFFFF, 0, (InData(i * RecSize + enum_MoreEventRecord_Small_830.功率_低位))))) / 10, "0.0")
 
                 MoreEventRecord_Small_830(i).S1电压情况 = IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.S1S2电压情况) = &HFFFF, 0, GetDisplayStr(Volt_status1_C, Volt_status1_TW, Volt_status1_E, (InData(i * RecSize + enum_MoreEventRecord_Small_830.S1S2电压情况) And &HFF)))
                 MoreEventRecord_Small_830(i).S2电压情况 = IIf(InData(i * RecSize + enum_MoreEventRecord_Small_830.S1S2电压情况) = &HFFFF, 0, GetDisplayStr(Volt_status2_C, Volt_status2_TW, Volt_status2_E, (InData(i * RecSize + enum_MoreEventRecord_Small_830.S1S2电压情况) And &HFF00) >> 8))

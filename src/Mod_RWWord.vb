@@ -42,7 +42,7 @@ Module Mod_RWWord
 
         If ZK.WriteNewChinese = True Then
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "解锁", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "解锁", False)
 #End If
             ' Any failed step clears WorkNum and skips the rest of the sequence.
             If ReadWriteZiKu(0, 9, ZK.ChinesePoint_Addr, 0) = False Then
@@ -56,8 +56,8 @@ Module Mod_RWWord
             For i = 0 To 3
                 If ZK.StrDefaultNum >= 256 And i < 3 Then Continue For
 #If PrintDebug Then
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "擦除", False)
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "擦除&H803C800 + " & i & " 后2k ", False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "擦除", False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "擦除&H803C800 + " & i & " 后2k ", False)
 #End If
                 If ReadWriteZiKu(0, 9, ZK.ChinesePoint_Addr + (2048 * i), 1, "0") = False Then
                     WorkNum = 0
@@ -66,14 +66,14 @@ Module Mod_RWWord
             Next
         ElseIf ZK.WriteOther = True Then
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "解锁", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "解锁", False)
 #End If
             If ReadWriteZiKu(0, 9, ZK.OtherChar_Addr, 0) = False Then
                 WorkNum = 0
                 Exit Sub
             End If
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "擦除", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "擦除", False)
 #End If
             ' The other-character area is erased as a single 2 KB page.
             If ReadWriteZiKu(0, 9, ZK.OtherChar_Addr, 1) = False Then
@@ -88,7 +88,7 @@ Module Mod_RWWord
 #End Region
     '//-----------------------写字库---------------------------
     Public Sub WriteFlashZK()
-        Dim _Zk_Num, i, j As UInt16
+        Dim i As UInt16
         ' ClrFlashZK unlocks and erases and this routine writes and then locks, so ClrFlashZK must
         ' run first.
         ZK.NowWriteZK = True
@@ -103,15 +103,15 @@ Module Mod_RWWord
                 If ZK.StrDefaultNum >= 256 And i <= 256 Then Continue For
                 ZK.ByteNum += GetZiku(AscW(Mid(ZK.StrWord, i, 1)))
 #If PrintDebug Then
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff ").ToString & "发现新字 " & Mid(ZK.StrWord, i, 1), False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff ") & "发现新字 " & Mid(ZK.StrWord, i, 1), False)
 #End If
             Next
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteFlashZK" & "写汉字", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteFlashZK" & "写汉字", False)
             If ZK.StrDefaultNum >= 256 Then
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "写入起始" & "&H803C800 + 6k ", False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "写入起始" & "&H803C800 + 6k ", False)
             Else
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "写入起始" & "&H803C800 ", False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "写入起始" & "&H803C800 ", False)
             End If
 #End If
             ' 256 glyphs × 24 bytes = 6144 = &H1800, so new glyphs start right after the default
@@ -124,12 +124,12 @@ Module Mod_RWWord
                 Exit Sub
             End If
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteFlashZK" & "写汉字加锁", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteFlashZK" & "写汉字加锁", False)
 #End If
             For i = 0 To 4
                 If ZK.StrDefaultNum > 256 And i < 3 Then Continue For
 #If PrintDebug Then
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ClrFlashZK" & "擦除", False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ClrFlashZK" & "擦除", False)
 #End If
                 If ReadWriteZiKu(0, 9, ZK.ChinesePoint_Addr + (2048 * i), 2) = False Then
                     WorkNum = 0
@@ -138,14 +138,14 @@ Module Mod_RWWord
             Next
         ElseIf ZK.WriteOther = True Then
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteFlashZK" & "写字符", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteFlashZK" & "写字符", False)
 #End If
             If ReadWriteZiKu(0, 10, ZK.OtherChar_Addr, Len(ZK.ByteNum) / 2, ZK.ByteNum) = False Then
                 WorkNum = 0
                 Exit Sub
             End If
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteFlashZK" & "写字符加锁", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteFlashZK" & "写字符加锁", False)
 #End If
             If ReadWriteZiKu(0, 9, ZK.OtherChar_Addr, 2) = False Then
                 WorkNum = 0
@@ -165,16 +165,8 @@ Module Mod_RWWord
 
     Function GetZiku(ByVal StrUcode As UInt16) As String
         Const Size As Long = 24     ' the size of pattern store
-        Dim HZKChunk As Long  ' chunk size
-        Dim Buffer() As Byte  ' buffer size
-        Dim NextOut As Long  ' chunk
-        Dim strBuffer As String
         Dim strz1 As System.Text.StringBuilder
         strz1 = New System.Text.StringBuilder()
-        Dim strZKA(47) As String
-        Dim strZKA1 As String() = New String(47) {}
-
-        Dim hex_Storage(23) As Byte
         Dim i As Integer = 0
         Dim offset As UInt32
         Dim j As Byte
@@ -189,8 +181,6 @@ Module Mod_RWWord
             If StrUcode = &H2109 Then
                 Return "0609090601FF212173070000000000000407040000000000"
             End If
-            Dim StrUcodeH As Byte = (StrUcode And &HFF00) / 256 And 255
-            Dim StrUcodeL As Byte = StrUcode And 255
             If StrUcode >= &H3000 Then
                 ' &H4E00 gives (&H4E00 - &H3000) × 24 = 184320.
                 offset = (StrUcode - &H3000) * Size
@@ -202,7 +192,7 @@ Module Mod_RWWord
                     Dim objFindFile As System.IO.FileStream
                     objFindFile = New System.IO.FileStream(szFilename, IO.FileMode.Open, IO.FileAccess.Read)
                     Dim lSize As Long = objFindFile.Length
-                    ZK12Buffer = New Byte((lSize) - 1) {}
+                    ZK12Buffer = New Byte(lSize - 1) {}
                     objFindFile.Read(ZK12Buffer, 0, ZK12Buffer.Length)
                     objFindFile.Close()
                     ' A glyph cut short by the end of the file raises an exception in the copy
@@ -215,7 +205,6 @@ Module Mod_RWWord
                 End If
                 Dim hexstr(23) As Byte
                 For i = 0 To 23
-                    hex_Storage(i) = ZK12Buffer(offset + i)
                     hexstr(i) = ZK12Buffer(offset + i)
                 Next
 
@@ -239,19 +228,18 @@ Module Mod_RWWord
     '////////////////////////////////////////////////////
     Public Sub WriteUcode()
         Dim _Zk_Num As Integer
-        Dim b As Integer
         Dim temp_Ucode As String = ""
         Dim i As Integer
         '*******************写入汉字的个数**************************
 #If PrintDebug Then
-        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteUcode" & "写入汉字的个数", False)
+        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteUcode" & "写入汉字的个数", False)
 #End If
         ' The character count is written to &H4E21 before the codes, and its result is not
         ' checked.
         ReadWriteData(0, 6, &H4E21, Len(ZK.StrWord), 0, -1, 100)
 
 #If PrintDebug Then
-        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteUcode" & "写Ucode码", False)
+        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteUcode" & "写Ucode码", False)
 #End If
         '**********************形成数据**********************************
         ZK.StrWordUcode = ""
@@ -268,7 +256,7 @@ Module Mod_RWWord
                 _Zk_Num = _Zk_Num + 1
             End If
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteUcode" & "解锁", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteUcode" & "解锁", False)
 #End If
             If ReadWriteZiKu(0, 9, ZK.ChineseUcodeWrite_Addr, 0) = False Then
                 WorkNum = 0
@@ -277,7 +265,7 @@ Module Mod_RWWord
             '*******************发送擦除指令**************************
             For i = 0 To _Zk_Num - 1
 #If PrintDebug Then
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteUcode" & "擦除", False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteUcode" & "擦除", False)
 #End If
                 If ReadWriteZiKu(0, 9, ZK.ChineseUcodeWrite_Addr + (i * 2048), 1) = False Then
                     WorkNum = 0
@@ -287,7 +275,7 @@ Module Mod_RWWord
             '*******************发送写入指令*****************************
 
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteUcode" & "写数据", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteUcode" & "写数据", False)
 #End If
             If ReadWriteZiKu(0, 10, ZK.ChineseUcodeWrite_Addr, Len(ZK.StrWordUcode) / 2, ZK.StrWordUcode) = False Then
                 MsgBox(Info(info_Text.写入数据失败))
@@ -295,7 +283,7 @@ Module Mod_RWWord
                 Exit Sub
             End If
 #If PrintDebug Then
-            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "WriteUcode" & "加锁", False)
+            debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "WriteUcode" & "加锁", False)
 #End If
             '*******************发送加锁指令*****************************
             If ReadWriteZiKu(0, 9, ZK.ChineseUcodeWrite_Addr, 2) = False Then
@@ -449,7 +437,6 @@ Module Mod_RWWord
     ''' </summary>
     Public Sub string_Conversion_A(ByVal inString As String, ByVal N As UShort)
 
-        Dim TempS As String
         Dim i As Short
         Dim TempA As String
         Dim TempI As Integer
@@ -509,7 +496,7 @@ Module Mod_RWWord
         '/*将整数（2字节压缩）转换为带结束符的字符串*/
         For i = 0 To 9
             TempA(i * 2) = IndataConfig(N + i) And 255
-            TempA(i * 2 + 1) = CType(IndataConfig(N + i) >> 8, UInt16)
+            TempA(i * 2 + 1) = IndataConfig(N + i) >> 8
         Next
         TempS = ""
         For i = 0 To 19
@@ -551,19 +538,15 @@ Module Mod_RWWord
     Public Function ReadWriteZiKu(ByVal Addr As Byte, ByVal FunNum As Byte, ByVal StartAddr As UInt64, ByVal ByteLen As Integer,
                                   Optional ByVal ByteStr As String = "0") As Boolean
         debugPrint("#######" & "字库操作", False)
-        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteZiKu" & "功能码" & FunNum & "起始地址" & vbTab & StartAddr & "长度" & ByteLen & "内容" & ByteStr, False)
-        Dim temp_LastReceive() As Byte = New Byte(1 - 1) {}
-        Dim temp_SendDataLen, temp_SendDataLen1, temp_WriteCounter, temp_ReadCounter, i As UInt16
+        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteZiKu" & "功能码" & FunNum & "起始地址" & vbTab & StartAddr & "长度" & ByteLen & "内容" & ByteStr, False)
+        Dim temp_LastReceive() As Byte = New Byte(0) {}
+        Dim temp_SendDataLen, temp_SendDataLen1, temp_WriteCounter As UInt16
         Dim temp_Res As Boolean
         ' Set once for the whole call, not once per chunk, so three failed replies in total,
         ' across all chunks, end the transfer.
         Dim temp_TimeOutCount As Byte = 3
-        Dim temp_TimeOutCount1 As Byte = 3
-        Dim temp_Data_offset As Byte
-        Dim temp_HoldTime, temp_HoldStartTime As Long
+        Dim temp_HoldStartTime As Long
         Dim Data_offset As UInt16 = 0
-        Dim Send_Data_offset As UInt16 = 0
-        Dim ByteLen_Temp As Integer = ByteLen
         Com_Hold = True
         On Error GoTo ZiKuEnd
         Do
@@ -603,9 +586,9 @@ Module Mod_RWWord
                     temp_LastReceive = New Byte(9) {}
                     temp_LastReceive(0) = Addr
                     temp_LastReceive(1) = FunNum
-                    temp_LastReceive(2) = CType((StartAddr >> 24), Byte)
-                    temp_LastReceive(3) = CType((((StartAddr >> 16)) And 255), Byte)
-                    temp_LastReceive(4) = CType((((StartAddr >> 8)) And 255), Byte)
+                    temp_LastReceive(2) = CType(StartAddr >> 24, Byte)
+                    temp_LastReceive(3) = CType((StartAddr >> 16) And 255, Byte)
+                    temp_LastReceive(4) = CType((StartAddr >> 8) And 255, Byte)
                     temp_LastReceive(5) = CType(StartAddr And 255, Byte)
                     temp_LastReceive(6) = CType(temp_SendDataLen >> 8, Byte)
                     temp_LastReceive(7) = temp_SendDataLen And 255
@@ -622,10 +605,10 @@ Module Mod_RWWord
                     temp_LastReceive = New Byte(7 + temp_SendDataLen + 1) {}
                     temp_LastReceive(0) = Addr
                     temp_LastReceive(1) = FunNum
-                    temp_LastReceive(2) = CType(((StartAddr + Data_offset) >> 24), Byte)
-                    temp_LastReceive(3) = CType(((((StartAddr + Data_offset) >> 16)) And 255), Byte)
-                    temp_LastReceive(4) = CType(((((StartAddr + Data_offset) >> 8)) And 255), Byte)
-                    temp_LastReceive(5) = CType(((StartAddr + Data_offset)) And 255, Byte)
+                    temp_LastReceive(2) = CType((StartAddr + Data_offset) >> 24, Byte)
+                    temp_LastReceive(3) = CType(((StartAddr + Data_offset) >> 16) And 255, Byte)
+                    temp_LastReceive(4) = CType(((StartAddr + Data_offset) >> 8) And 255, Byte)
+                    temp_LastReceive(5) = CType((StartAddr + Data_offset) And 255, Byte)
                     temp_LastReceive(6) = CType(temp_SendDataLen, Byte)
                     For temp_WriteCounter = 0 To temp_SendDataLen - 1
                         ' Two hex digits per byte, so byte k of this chunk is at character 2 *
@@ -640,12 +623,12 @@ Module Mod_RWWord
                     temp_LastReceive(7 + temp_SendDataLen) = CRCL
                     temp_LastReceive(8 + temp_SendDataLen) = CRCH
                 End If
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteZiKu" & IIf(USB_Com, "USB", "COM") & "发送数据" & vbTab & ByteArray2HexString(temp_LastReceive), False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteZiKu" & IIf(USB_Com, "USB", "COM") & "发送数据" & vbTab & ByteArray2HexString(temp_LastReceive), False)
 
                 '************************USB连接处理开始************************
                 If USB_Com Then
                     If USB_HID.WriteReport(temp_LastReceive) = False Then
-                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteZiKu" & "USB发送数据失败", False)
+                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteZiKu" & "USB发送数据失败", False)
                         ' A failed USB write ends the transfer at once, with no retry.
                         Exit Do
                     End If
@@ -675,7 +658,7 @@ Module Mod_RWWord
                     While USB_HID.ReadReport(temp_LastReceive) = False
                         ' 20,000,000 ticks of 100 ns are 2 seconds.
                         If Now.Ticks - temp_HoldStartTime > 20000000 Then
-                            debugPrint(("接收超时"), False)
+                            debugPrint("接收超时", False)
                             GoTo Read
                         End If
                     End While
@@ -683,7 +666,7 @@ Module Mod_RWWord
                     '************************USB连接处理结束************************
                     While COM.BytesToRead <> temp_LastReceive.Length
                         If Now.Ticks - temp_HoldStartTime > 20000000 Then
-                            debugPrint(("接收超时"), False)
+                            debugPrint("接收超时", False)
                             Exit While
                         End If
                     End While
@@ -691,7 +674,7 @@ Module Mod_RWWord
                         COM.Read(temp_LastReceive, 0, temp_LastReceive.Length)
                     Else
                         temp_TimeOutCount = temp_TimeOutCount - 1
-                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "数据失败Com口没有回数据", False)
+                        debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "数据失败Com口没有回数据", False)
                         If temp_TimeOutCount <= 0 Then
                             Exit Do
                         Else
@@ -700,7 +683,7 @@ Module Mod_RWWord
                     End If
                 End If
 Read:
-                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff").ToString & "ReadWriteZiKu" & "收到数据" & vbTab & ByteArray2HexString(temp_LastReceive), False)
+                debugPrint(Format(Now, "yyyy-MM-dd HH:mm:ss.fff") & "ReadWriteZiKu" & "收到数据" & vbTab & ByteArray2HexString(temp_LastReceive), False)
                 CRCH = 255
                 CRCL = 255
                 ' The CRC covers every byte but the last two, and is compared low byte first, as

@@ -448,7 +448,7 @@ Partial Public Class frmWatch
         Label59.Text = Format(ModuleData(7), "00") & "-" & Format(ModuleData(8), "00") & "-" & Format(ModuleData(9), "00")
         ' The year is stored as two digits and prefixed with "20". The value in parentheses is
         ' shown unpadded, and the other fields are zero-padded to two digits.
-        Label21.Text = "20" & Format(RealTimeData(43), "00") & "-" & Format(RealTimeData(44), "00") & "-" & Format(RealTimeData(45), "00") & "(" & CUInt(RealTimeData(46)) & ")" & " " & Format(RealTimeData(47), "00") & ":" & Format(RealTimeData(48), "00") & ":" & Format(RealTimeData(49), "00")
+        Label21.Text = "20" & Format(RealTimeData(43), "00") & "-" & Format(RealTimeData(44), "00") & "-" & Format(RealTimeData(45), "00") & "(" & RealTimeData(46) & ")" & " " & Format(RealTimeData(47), "00") & ":" & Format(RealTimeData(48), "00") & ":" & Format(RealTimeData(49), "00")
 
     End Sub
 
