@@ -144,13 +144,13 @@ Module Common
             writer.WriteEndElement()
 
             writer.WriteStartElement("Config")
-            WriteConfig(writer, Enums.BigConfig.Config_ACVolt.ToString, 0, 27)
-            WriteConfig(writer, Enums.BigConfig.Config_ATS.ToString, 28, 10)
-            WriteConfig(writer, Enums.BigConfig.Config_Gens.ToString, 39, 19)
-            WriteConfig(writer, Enums.BigConfig.Config_Timer.ToString, 59, 22)
-            WriteConfig(writer, Enums.BigConfig.Config_Input.ToString, 82, 3)
-            WriteConfig(writer, Enums.BigConfig.Config_Output.ToString, 86, 7)
-            WriteConfig(writer, Enums.BigConfig.Config_Module.ToString, 94, 8)
+            WriteConfig(writer, Enums.BigConfig.Config_ACVolt.ToString, PY_ACVolt, 27)
+            WriteConfig(writer, Enums.BigConfig.Config_ATS.ToString, PY_ATS, 10)
+            WriteConfig(writer, Enums.BigConfig.Config_Gens.ToString, PY_Gens, 19)
+            WriteConfig(writer, Enums.BigConfig.Config_Timer.ToString, PY_Timer, 22)
+            WriteConfig(writer, Enums.BigConfig.Config_Input.ToString, PY_Input, 3)
+            WriteConfig(writer, Enums.BigConfig.Config_Output.ToString, PY_Output, 7)
+            WriteConfig(writer, Enums.BigConfig.Config_Module.ToString, PY_Module, 8)
 
             writer.WriteEndElement()
 
@@ -195,15 +195,15 @@ Module Common
                 Exit Function
             End If
             If SoftName <> ModName Then ModName = SoftName
-            RConfig(xmlDoc, Enums.BigConfig.Config_ACVolt.ToString, 0, 27)
-            RConfig(xmlDoc, Enums.BigConfig.Config_ATS.ToString, 28, 10)
-            RConfig(xmlDoc, Enums.BigConfig.Config_Gens.ToString, 39, 19)
+            RConfig(xmlDoc, Enums.BigConfig.Config_ACVolt.ToString, PY_ACVolt, 27)
+            RConfig(xmlDoc, Enums.BigConfig.Config_ATS.ToString, PY_ATS, 10)
+            RConfig(xmlDoc, Enums.BigConfig.Config_Gens.ToString, PY_Gens, 19)
 
-            RConfig(xmlDoc, Enums.BigConfig.Config_Timer.ToString, 59, 22)
-            RConfig(xmlDoc, Enums.BigConfig.Config_Input.ToString, 82, 3)
-            RConfig(xmlDoc, Enums.BigConfig.Config_Output.ToString, 86, 7)
+            RConfig(xmlDoc, Enums.BigConfig.Config_Timer.ToString, PY_Timer, 22)
+            RConfig(xmlDoc, Enums.BigConfig.Config_Input.ToString, PY_Input, 3)
+            RConfig(xmlDoc, Enums.BigConfig.Config_Output.ToString, PY_Output, 7)
 
-            RConfig(xmlDoc, Enums.BigConfig.Config_Module.ToString, 94, 8)
+            RConfig(xmlDoc, Enums.BigConfig.Config_Module.ToString, PY_Module, 8)
 
             Node = xmlDoc.SelectSingleNode("//Description1")
             Config_string.控制器描述1 = Node.InnerText.Trim

@@ -77,7 +77,7 @@ Module Main_Work
                             ' Slave address 0 is used because the module's current address is
                             ' being replaced by WriteModaddr. On success the cycle restarts from
                             ' step 1.
-                            If ReadWriteData(0, 6, 3400, WriteModaddr, 0, -1, 100) Then
+                            If ReadWriteData(0, 6, Addr_Module, WriteModaddr, 0, -1, 100) Then
                                 WorkNum = 0
                                 WriteModaddr = 0
                                 TestConnect = False
@@ -95,7 +95,7 @@ Module Main_Work
                     End If
                 
                     ' A failed identity read marks the link as untested and restarts the cycle.
-                    If Not ReadWriteData(ModAddr, 3, 9900, 19, 0, -1, 100) Then
+                    If Not ReadWriteData(ModAddr, 3, Addr_ModuleInfo, 19, 0, -1, 100) Then
                         TestConnect = True
                         WorkNum = 0
                     Else
@@ -142,14 +142,14 @@ Module Main_Work
                             comFlag = InData(0)
                         End If
                         '读取表地址的模块地址以及模块型号
-                        If Not ReadWriteData(ModAddr, 3, 0, 8, 0, -1, 100) Then
+                        If Not ReadWriteData(ModAddr, 3, Addr_JianKong, 8, 0, -1, 100) Then
                             WorkNum = 0
                             Exit Sub
                         Else
                             InData.CopyTo(BitData, 0)
                         End If
                         If ComCmd.RMonitorConfig Then
-                            If Not ReadWriteData(ModAddr, 3, 1000, 76, 0, -1, 100) Then
+                            If Not ReadWriteData(ModAddr, 3, Addr_Monitor, 76, 0, -1, 100) Then
                                 WorkNum = 0
                                 Exit Sub
                             Else
@@ -250,7 +250,7 @@ Module Main_Work
                 Case 5 '读精准充电数据
                     If ComCmd.ReadJZData Then
                         '读数据块
-                        If Not ReadWriteData(ModAddr, 3, 9000, 14, 0, -1, 100) Then
+                        If Not ReadWriteData(ModAddr, 3, Addr_CompanyJZ, 14, 0, -1, 100) Then
                             WorkNum = 0
                             Exit Sub
                         Else
@@ -336,7 +336,7 @@ Module Main_Work
                         Else
                             ' A failed send restarts the cycle. RemoteControl is not cleared here,
                             ' so the command stays pending.
-                            If Not ReadWriteData(ModAddr, 5, (15000 + ComCmd.RemoteControl) - 1, 0, 0, -1, 100) Then
+                            If Not ReadWriteData(ModAddr, 5, (Addr_Fun_05 + ComCmd.RemoteControl) - 1, 0, 0, -1, 100) Then
                                 WorkNum = 0
                                 Exit Sub
                             End If
@@ -355,7 +355,7 @@ Module Main_Work
                         If comFlag = 1 Or comFlag = 3 Then
                             RaiseEvent Ev_MsgboxShow(Info(info_Text.遥控不使能))
                         Else
-                            If Not ReadWriteData(ModAddr, 5, (15000 + ComCmd.RemoteControl) - 1, &HFF00, 0, -1, 100) Then
+                            If Not ReadWriteData(ModAddr, 5, (Addr_Fun_05 + ComCmd.RemoteControl) - 1, &HFF00, 0, -1, 100) Then
                                 WorkNum = 0
                                 Exit Sub
                             End If
@@ -604,7 +604,7 @@ Module Main_Work
             UI_Set_Exitbutton(True)
         End If
 
-        If ReadWriteData(ModAddr, 3, 2000, 28, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_ACVolt, 28, 0, -1, 100) Then
             If WriteConfigNow Then
                 RaiseEvent Ev_ProgressBarShow(5)
             Else
@@ -613,7 +613,7 @@ Module Main_Work
             InData.CopyTo(Data1, 0)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
-                debugPrint(2000L + RegOffset & vbTab & RegValue)
+                debugPrint(Addr_ACVolt + RegOffset & vbTab & RegValue)
                 RegOffset = RegOffset + 1
             Next
         Else
@@ -628,16 +628,16 @@ Module Main_Work
         If SFVersion = 10 Then
             dataLength = 10
         End If
-        If ReadWriteData(ModAddr, 3, 2200, dataLength, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_ATS, dataLength, 0, -1, 100) Then
             If WriteConfigNow Then
                 RaiseEvent Ev_ProgressBarShow(10)
             Else
                 RaiseEvent Ev_ProgressBarShow(30)
             End If
-            InData.CopyTo(Data1, 28)
+            InData.CopyTo(Data1, PY_ATS)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
-                debugPrint(2200L + RegOffset & vbTab & RegValue)
+                debugPrint(Addr_ATS + RegOffset & vbTab & RegValue)
                 RegOffset = RegOffset + 1
             Next
         Else
@@ -646,16 +646,16 @@ Module Main_Work
             Return False
         End If
 
-        If ReadWriteData(ModAddr, 3, 2400, 20, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_Gens, 20, 0, -1, 100) Then
             If WriteConfigNow Then
                 RaiseEvent Ev_ProgressBarShow(15)
             Else
                 RaiseEvent Ev_ProgressBarShow(50)
             End If
-            InData.CopyTo(Data1, 28 + 11)
+            InData.CopyTo(Data1, PY_Gens)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
-                debugPrint(2400L + RegOffset & vbTab & RegValue)
+                debugPrint(Addr_Gens + RegOffset & vbTab & RegValue)
                 RegOffset = RegOffset + 1
             Next
         Else
@@ -664,16 +664,16 @@ Module Main_Work
             Return False
         End If
 
-        If ReadWriteData(ModAddr, 3, 2600, 23, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_Timer, 23, 0, -1, 100) Then
             If WriteConfigNow Then
                 RaiseEvent Ev_ProgressBarShow(20)
             Else
                 RaiseEvent Ev_ProgressBarShow(60)
             End If
-            InData.CopyTo(Data1, 28 + 11 + 20)
+            InData.CopyTo(Data1, PY_Timer)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
-                debugPrint(2600L + RegOffset & vbTab & RegValue)
+                debugPrint(Addr_Timer + RegOffset & vbTab & RegValue)
                 RegOffset = RegOffset + 1
             Next
         Else
@@ -681,16 +681,16 @@ Module Main_Work
             UI_Set_Exitbutton(False)
             Return False
         End If
-        If ReadWriteData(ModAddr, 3, 3000, 4, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_Input, 4, 0, -1, 100) Then
             If WriteConfigNow Then
                 RaiseEvent Ev_ProgressBarShow(30)
             Else
                 RaiseEvent Ev_ProgressBarShow(90)
             End If
-            InData.CopyTo(Data1, 28 + 11 + 20 + 23)
+            InData.CopyTo(Data1, PY_Input)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
-                debugPrint(3000L + RegOffset & vbTab & RegValue)
+                debugPrint(Addr_Input + RegOffset & vbTab & RegValue)
                 RegOffset = RegOffset + 1
             Next
 
@@ -699,16 +699,16 @@ Module Main_Work
             UI_Set_Exitbutton(False)
             Return False
         End If
-        If ReadWriteData(ModAddr, 3, 3200, 8, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_Output, 8, 0, -1, 100) Then
             If WriteConfigNow Then
                 RaiseEvent Ev_ProgressBarShow(35)
             Else
                 RaiseEvent Ev_ProgressBarShow(95)
             End If
-            InData.CopyTo(Data1, 28 + 11 + 20 + 23 + 4)
+            InData.CopyTo(Data1, PY_Output)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
-                debugPrint(3200L + RegOffset & vbTab & RegValue)
+                debugPrint(Addr_Output + RegOffset & vbTab & RegValue)
                 RegOffset = RegOffset + 1
             Next
         Else
@@ -716,16 +716,16 @@ Module Main_Work
             UI_Set_Exitbutton(False)
             Return False
         End If
-        If ReadWriteData(ModAddr, 3, 3400, 9, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_Module, 9, 0, -1, 100) Then
             If WriteConfigNow Then
                 RaiseEvent Ev_ProgressBarShow(40)
             Else
                 RaiseEvent Ev_ProgressBarShow(98)
             End If
-            InData.CopyTo(Data1, 28 + 11 + 20 + 23 + 4 + 8)
+            InData.CopyTo(Data1, PY_Module)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
-                debugPrint(3400L + RegOffset & vbTab & RegValue)
+                debugPrint(Addr_Module + RegOffset & vbTab & RegValue)
                 RegOffset = RegOffset + 1
             Next
         Else
@@ -745,19 +745,19 @@ Module Main_Work
     Function ReadMonitorConfig(ByRef Data1() As UInt16) As Boolean
        
 
-        If ReadWriteData(ModAddr, 3, 2000, 28, 0, -1, 100) Then
+        If ReadWriteData(ModAddr, 3, Addr_ACVolt, 28, 0, -1, 100) Then
             InData.CopyTo(Data1, 0)
         Else
             Return False
         End If
 
-        If ReadWriteData(ModAddr, 3, 3000, 4, 0, -1, 100) Then
-            InData.CopyTo(Data1, 28 + 11 + 20 + 23)
+        If ReadWriteData(ModAddr, 3, Addr_Input, 4, 0, -1, 100) Then
+            InData.CopyTo(Data1, PY_Input)
         Else
             Return False
         End If
-        If ReadWriteData(ModAddr, 3, 3200, 8, 0, -1, 100) Then
-            InData.CopyTo(Data1, 28 + 11 + 20 + 23 + 4)
+        If ReadWriteData(ModAddr, 3, Addr_Output, 8, 0, -1, 100) Then
+            InData.CopyTo(Data1, PY_Output)
         Else
             Return False
         End If
@@ -782,23 +782,23 @@ TryagainWrite:
         ' 2600+, 82–85 → 3000+, 86–93 → 3200+, 94–102 → 3400+. For example, i = 30 → 2202 and i =
         ' 100 → 3406.
         For i = 0 To IndataConfig.GetLongLength(0) - 1
-            If i < 28 Then
-                WriteAddr = 2000 + i
-            ElseIf i < 28 + 11 Then
-                WriteAddr = 2200 + i - 28
+            If i < PY_ATS Then
+                WriteAddr = Addr_ACVolt + i
+            ElseIf i < PY_Gens Then
+                WriteAddr = Addr_ATS + i - PY_ATS
 
-            ElseIf i < 28 + 11 + 20 Then
-                WriteAddr = 2400 + i - 28 - 11
+            ElseIf i < PY_Timer Then
+                WriteAddr = Addr_Gens + i - PY_Gens
 
-            ElseIf i < 28 + 11 + 20 + 23 Then
-                WriteAddr = 2600 + i - 28 - 11 - 20
-            ElseIf i < 28 + 11 + 20 + 23 + 4 Then
-                WriteAddr = 3000 + i - 28 - 11 - 20 - 23
-            ElseIf i < 28 + 11 + 20 + 23 + 4 + 8 Then
-                WriteAddr = 3200 + i - 28 - 11 - 20 - 23 - 4
+            ElseIf i < PY_Input Then
+                WriteAddr = Addr_Timer + i - PY_Timer
+            ElseIf i < PY_Output Then
+                WriteAddr = Addr_Input + i - PY_Input
+            ElseIf i < PY_Module Then
+                WriteAddr = Addr_Output + i - PY_Output
 
-            ElseIf i < 28 + 11 + 20 + 23 + 4 + 8 + 9 Then
-                WriteAddr = 3400 + i - 28 - 11 - 20 - 23 - 4 - 8
+            ElseIf i < PY_Total Then
+                WriteAddr = Addr_Module + i - PY_Module
             End If
             ' Only registers that differ from the freshly read ModConfig are written. Clearing
             ' CancelFlag stops any further writes, but the loop still runs to the end.

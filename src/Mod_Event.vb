@@ -121,24 +121,24 @@ Friend Module Mod_Event
 
             '年月
 
-            EventRecord(i).EventTime = "20" & Strings.Right(Strings.Format(InData(j + 1) And 255, "00"), 2) & "-" & Strings.Right(Strings.Format(InData(j + 1) >> 8, "00"), 2) & "-" & Strings.Right(Strings.Format(InData(j + 2) And 255, "00"), 2) _
-                                             & " " & Strings.Right(Strings.Format(InData(j + 2) >> 8, "00"), 2) & ":" & Strings.Right(Strings.Format(InData(j + 3) And 255, "00"), 2) & ":" & Strings.Right(Strings.Format(InData(j + 3) >> 8, "00"), 2)
+            EventRecord(i).EventTime = "20" & Strings.Right(Strings.Format(InData(j + Event_Index.年月) And 255, "00"), 2) & "-" & Strings.Right(Strings.Format(InData(j + Event_Index.年月) >> 8, "00"), 2) & "-" & Strings.Right(Strings.Format(InData(j + Event_Index.日时) And 255, "00"), 2) _
+                                             & " " & Strings.Right(Strings.Format(InData(j + Event_Index.日时) >> 8, "00"), 2) & ":" & Strings.Right(Strings.Format(InData(j + Event_Index.分秒) And 255, "00"), 2) & ":" & Strings.Right(Strings.Format(InData(j + Event_Index.分秒) >> 8, "00"), 2)
 
 
-            EventRecord(i).VA1 = CStr(InData(j + 4))
-            EventRecord(i).VB1 = CStr(InData(j + 5))
-            EventRecord(i).VC1 = CStr(InData(j + 6))
-            EventRecord(i).VA2 = CStr(InData(j + 7))
-            EventRecord(i).VB2 = CStr(InData(j + 8))
-            EventRecord(i).VC2 = CStr(InData(j + 9))
+            EventRecord(i).VA1 = CStr(InData(j + Event_Index.VA1))
+            EventRecord(i).VB1 = CStr(InData(j + Event_Index.VB1))
+            EventRecord(i).VC1 = CStr(InData(j + Event_Index.VC1))
+            EventRecord(i).VA2 = CStr(InData(j + Event_Index.VA2))
+            EventRecord(i).VB2 = CStr(InData(j + Event_Index.VB2))
+            EventRecord(i).VC2 = CStr(InData(j + Event_Index.VC2))
 
             ' Frequencies are stored in tenths, so 500 is shown as "50.0".
-            EventRecord(i).Frequency1 = Strings.Format(InData(j + 10) / 10, "0.0")
-            EventRecord(i).Frequency2 = Strings.Format(InData(j + 11) / 10, "0.0")
+            EventRecord(i).Frequency1 = Strings.Format(InData(j + Event_Index.频率1) / 10, "0.0")
+            EventRecord(i).Frequency2 = Strings.Format(InData(j + Event_Index.频率2) / 10, "0.0")
 
             ' The low byte of the last word is the S1 status and the high byte is the S2 status.
-            EventRecord(i).VoltStatus1 = GetDisplayStr(Volt_status1_C, Volt_status1_TW, Volt_status1_E, InData(j + 12) And 255)
-            EventRecord(i).VoltStatus2 = GetDisplayStr(Volt_status2_C, Volt_status2_TW, Volt_status2_E, InData(j + 12) >> 8)
+            EventRecord(i).VoltStatus1 = GetDisplayStr(Volt_status1_C, Volt_status1_TW, Volt_status1_E, InData(j + Event_Index.S1S2电压情况) And 255)
+            EventRecord(i).VoltStatus2 = GetDisplayStr(Volt_status2_C, Volt_status2_TW, Volt_status2_E, InData(j + Event_Index.S1S2电压情况) >> 8)
 
             i += 1
         Next

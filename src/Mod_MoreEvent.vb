@@ -97,8 +97,8 @@ Module Mod_MoreEvent
 
     ''' <summary>
     ''' Offsets 0–14 match the 821 layout, so the shared decoding lines read the same places. The
-    ''' third-supply fields are appended at 15–19, and 总数 must stay equal to RecSize in
-    ''' ReadMoreEventlog_Small_830.
+    ''' third-supply fields are appended at 15–19, and 总数 is the sample size that
+    ''' ReadMoreEventlog_Small_830 reads.
     ''' </summary>
     Public Enum enum_MoreEventRecord_Small_830
         VA1 = 0
@@ -288,9 +288,9 @@ Module Mod_MoreEvent
         End If
     End Function
     Public Function ReadMoreEventlog_Small_821(ByVal startAddr As UInteger) As Boolean
-        ' Must equal enum_MoreEventRecord_Small_821.总数. Each sample takes RecSize consecutive
-        ' registers, and the enum values are offsets inside one sample.
-        Const RecSize As Integer = 15 '821:15,830:20,
+        ' Each sample takes RecSize consecutive registers, and the enum values are offsets inside
+        ' one sample.
+        Const RecSize As Integer = enum_MoreEventRecord_Small_821.总数
         Dim i As Short
         Try
 
@@ -343,7 +343,7 @@ Module Mod_MoreEvent
         End Try
     End Function
     Public Function ReadMoreEventlog_Small_830(ByVal startAddr As UInteger) As Boolean
-        Const RecSize As Integer = 20 '821:15,830:20,
+        Const RecSize As Integer = enum_MoreEventRecord_Small_830.总数
         Dim i As Short
         Try
             If ReadWriteData(ModAddr, 3, startAddr + 4, RecSize * MoreEventChoiceNum, 0, 0, 90) = False Then Return False
