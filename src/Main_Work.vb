@@ -610,7 +610,7 @@ Module Main_Work
             Else
                 RaiseEvent Ev_ProgressBarShow(20)
             End If
-            InData.CopyTo(Data1, 0)
+            InData.CopyTo(Data1, PY_ACVolt)
             Dim RegOffset As Integer = 0
             For Each RegValue In InData
                 debugPrint(Addr_ACVolt + RegOffset & vbTab & RegValue)
@@ -746,7 +746,7 @@ Module Main_Work
        
 
         If ReadWriteData(ModAddr, 3, Addr_ACVolt, 28, 0, -1, 100) Then
-            InData.CopyTo(Data1, 0)
+            InData.CopyTo(Data1, PY_ACVolt)
         Else
             Return False
         End If
